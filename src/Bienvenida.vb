@@ -1,0 +1,25 @@
+Public Class Bienvenida
+
+    Dim S As Integer
+    Public Sub New()
+
+        ' Esta llamada es exigida por el diseñador.
+        InitializeComponent()
+
+    End Sub
+
+    Private Sub Bienvenida_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Timer1.Start()
+    End Sub
+    ''' <summary>
+    ''' Timer1 keeps the default 100 ms interval, so 30 ticks close the splash after about 3
+    ''' seconds.
+    ''' </summary>
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        S = S + 1
+        If S = 30 Then
+            Me.Close()
+            S = 0
+        End If
+    End Sub
+End Class
