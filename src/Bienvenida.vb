@@ -9,6 +9,7 @@ Public Class Bienvenida
     End Sub
 
     Private Sub Bienvenida_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Timer1.Start()
     End Sub
     ''' <summary>
@@ -21,5 +22,10 @@ Public Class Bienvenida
             Me.Close()
             S = 0
         End If
+    End Sub
+
+    Private Sub TextBox1_DoubleClick(sender As Object, e As EventArgs) Handles TextBox1.DoubleClick
+        ' Double-click overwrites the name with the text VerTeclado returns for the current value.
+        TextBox1.Text = Teclado.Virtual.VerTeclado(TextBox1.Text)
     End Sub
 End Class

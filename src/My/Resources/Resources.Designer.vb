@@ -209,6 +209,16 @@ Namespace My.Resources
         '''<summary>
         '''  Busca un recurso adaptado de tipo System.Drawing.Bitmap.
         '''</summary>
+        Friend ReadOnly Property conecteSaint() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("conecteSaint", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Busca un recurso adaptado de tipo System.Drawing.Bitmap.
+        '''</summary>
         Friend ReadOnly Property CtrolY() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("CtrolY", resourceCulture)
