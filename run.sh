@@ -12,7 +12,6 @@ trap stop EXIT
 wait_port() { for _ in $(seq 1 120); do (echo >/dev/tcp/127.0.0.1/$1) 2>/dev/null && return 0; sleep 0.5; done; echo "port $1 did not open"; return 1; }
 
 build() {
-  make -s -C stubs/PrnReports || return 1
   dotnet build -v q -nologo stubs/SqlServer/SqlServer.vbproj || return 1
   dotnet build -v q -nologo stubs/Licencia/Licencia.vbproj || return 1
   dotnet build -v q -nologo "$@" || return 1
