@@ -5,10 +5,23 @@ Imports System.IO
 ''' The test environment: the SQL Server stand-in that run.sh starts, a fresh Saint company database
 ''' per test, made the program's active connection the way Form1 leaves it after choosing a company.
 ''' </summary>
-Public Module Entorno
+Friend Module Entorno
     Public Const Servidor As String = "127.0.0.1,14330"
     Public Const UsuarioSql As String = "sa"
     Public Const ClaveSql As String = "Telrevex2024"
+
+    ''' <summary>The program's default form instances (My.Forms) and settings (My.Settings).</summary>
+    Public ReadOnly Property Formularios As Global.TELREVEX.My.MyProject.MyForms
+        Get
+            Return Global.TELREVEX.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Ajustes As Global.TELREVEX.My.MySettings
+        Get
+            Return Global.TELREVEX.My.MySettings.Default
+        End Get
+    End Property
 
     Public Function Cadena(bd As String) As String
         Return "Data Source=" & Servidor & "; initial catalog = " & bd & "; user id =" & UsuarioSql & "; password =" & ClaveSql
@@ -30,8 +43,8 @@ Public Module Entorno
         Ejecutar(bd, File.ReadAllText(Raiz("stubs/SqlServer/saint.sql")))
         Conex.IdVersion = "1.3.7"
         Conex.ConxSQL = Cadena(bd)
-        My.Settings.ConxSQL = Conex.ConxSQL
-        My.Settings.LicenSaintClient = VerCampoSaconf("NroSerial")
+        Ajustes.ConxSQL = Conex.ConxSQL
+        Ajustes.LicenSaintClient = VerCampoSaconf("NroSerial")
         If instalar Then Instalacion.Programar(New ProgressBar, New Label, New Panel)
         Return bd
     End Function
