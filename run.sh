@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# ./run.sh test  : builds everything, starts the stand-ins and runs all tests
+# ./run.sh test  : builds everything, starts the stand-ins and runs all tests (more args go to dotnet test)
 # ./run.sh start : builds, starts the stand-ins and the program (Form1)
 set -uo pipefail
 cd "$(dirname "$0")"
@@ -35,7 +35,7 @@ case "${1:-}" in
     services || exit 1
     export TELREVEX_MAIL="$RUN/mail"
     xvfb-run -a dotnet test --no-build -nologo tests/TELREVEX.Tests/TELREVEX.Tests.vbproj \
-      --logger "console;verbosity=normal" --logger "trx;LogFileName=$RUN/tests.trx"
+      --logger "console;verbosity=normal" --logger "trx;LogFileName=$RUN/tests.trx" "${@:2}"
     ;;
   start)
     build src/TELREVEX.vbproj || exit 1

@@ -49,6 +49,12 @@ Friend Module Entorno
         Return bd
     End Function
 
+    ''' <summary>Clicks a control as a user would, also on a form that is not shown.</summary>
+    Public Sub Clic(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
     Public Sub Ejecutar(bd As String, sql As String)
         Using cn As New SqlConnection(Cadena(bd)), cmd As New SqlCommand(sql, cn)
             cn.Open()
