@@ -102,7 +102,7 @@ Module ControlZ
     Public Function MostrarNroDControlZ(ByRef CodigoModulo As String, EsServ As String) As DataTable
         Try
             Conexion()
-            cmd = New SqlClient.SqlCommand("SELECT DISTINCT(NumeroD) FROM AMPSCONTROLZ WHERE CodMod=@CodMod AND EsServ=@EsServ AND FechaE=FORMAT(GETDATE(),'yyyyMMdd') ORDER BY NumeroD DESC")
+            cmd = New SqlClient.SqlCommand("SELECT DISTINCT(NumeroD) FROM TelrevexControlZ WHERE CodMod=@CodMod AND EsServ=@EsServ AND FechaE=FORMAT(GETDATE(),'yyyyMMdd') ORDER BY NumeroD DESC")
             cmd.Parameters.AddWithValue("@CodMod", If(CodigoModulo, ""))
             cmd.Parameters.AddWithValue("@EsServ", If(EsServ, ""))
             cmd.Connection = cnn

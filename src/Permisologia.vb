@@ -127,7 +127,7 @@ Module Permisologia
                   CREATE TABLE TempTELREVEXPerMod(CodNivel INT,CodMod INT,Resp INT)   
                   DECLARE @CODMOD SYSNAME
                   DECLARE cur_back CURSOR FOR
-                  SELECT CodMod FROM AMPSMOD ORDER BY CodMod
+                  SELECT CodMod FROM TelrevexMod ORDER BY CodMod
                   OPEN cur_back 
                   FETCH NEXT FROM cur_back 
                   INTO @CODMOD 
@@ -364,7 +364,7 @@ WHEN NOT MATCHED BY SOURCE THEN
                   CREATE TABLE TempTelrevexPerMod(CodNivel INT,CodMod INT,Resp INT)   
                   DECLARE @CODMOD SYSNAME
                   DECLARE cur_back CURSOR FOR
-                  SELECT CodMod FROM AMPSMOD ORDER BY CodMod
+                  SELECT CodMod FROM TelrevexMod ORDER BY CodMod
                   OPEN cur_back 
                   FETCH NEXT FROM cur_back 
                   INTO @CODMOD 
