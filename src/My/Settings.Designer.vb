@@ -217,6 +217,15 @@ Namespace My
                 Me("VerSaint") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8731/api/licencia")>  _
+        Public ReadOnly Property ApiSaint() As String
+            Get
+                Return CType(Me("ApiSaint"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
