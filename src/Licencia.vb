@@ -27,10 +27,11 @@ Module Licencia
         Dim Lic As JObject
         Try
             Dim Fabrica As New ChannelFactory(Of ServicioSaint.IService)("BasicHttpBinding_IService")
-            Lic = JObject.Parse(Fabrica.CreateChannel().GetLicenseBySerial(Serial, My.Settings.Serial))
+            ' Off the UI thread: there, Mono's WCF client at times waits out its whole timeout.
+            Lic = JObject.Parse(Task.Run(Function() Fabrica.CreateChannel().GetLicenseBySerial(Serial, My.Settings.Serial)).Result)
             Fabrica.Close()
         Catch ex As Exception
-            Return "Sin respuesta del servicio de licencias: " & ex.Message
+            Return "Sin respuesta del servicio de licencias: " & ex.GetBaseException().Message
         End Try
         Dim FechaVenc As Date? = Lic.Value(Of Date?)("FechaVenc")
         Dim Valida As Boolean = If(Lic.Value(Of Boolean?)("Valida"), False) And FechaVenc.HasValue
