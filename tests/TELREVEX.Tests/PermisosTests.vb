@@ -1,0 +1,77 @@
+Imports System.Reflection
+
+''' <summary>Jobs 5 and 9: module rights per level (Form5) shape the menu (Form11); a station's default user (Form6).</summary>
+Public Class PermisosTests
+    Private Sub Ingresar(usuario As String)
+        Formularios.Form11 = Nothing
+        Formularios.Form1.TextBox1.Text = usuario
+        Formularios.Form1.TextBox2.Text = usuario
+        Clic(Formularios.Form1.Button1)
+    End Sub
+
+    Private Sub Evento(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Picks the level group in the left tree, then right-clicks the module and chooses "No Permite Acceso".</summary>
+    Private Sub Negar(f As Form5, nivel As String, modulo As String)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith(nivel & " "))
+        Dim nodo = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = modulo)
+        f.TreeView2.SelectedNode = nodo
+        Evento(f.TreeView2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Right, 1, 0, 0))
+        f.TreeView2.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "No Permite Acceso").PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Form5_NegarModulo_LoOcultaEnElMenuDelNivel_YAudita()
+        Dim bd = NuevaEmpresa()
+        Const Caso As String = "Mod:. NO permite acceso al nivel: Supervisor, del modulo: Visor de Precios"
+        Dim auditados = CInt(Valor("TELREVEX", "SELECT COUNT(*) FROM TelrevexAudi WHERE Caso = '" & Caso & "' AND Usuario = '001'"))
+        Ingresar("001")
+        Dim f = Formularios.Form5
+        f.Show()
+        Application.DoEvents()
+        Negar(f, "2", "Visor de Precios")
+        ' Level 1 may never lose Permisologia.
+        Negar(f, "1", "Permisologia")
+        f.Close()
+        Application.DoEvents()
+
+        Assert.True(Visto("Este nivel no permite bloqueos en este modulo!!!"))
+        Assert.Equal(1, CInt(Valor(bd, "SELECT Resp FROM TelrevexPerMod WHERE CodNivel = 1 AND CodMod = 4")))
+        Assert.Equal(auditados + 1, CInt(Valor("TELREVEX", "SELECT COUNT(*) FROM TelrevexAudi WHERE Caso = '" & Caso & "' AND Usuario = '001'")))
+
+        Ingresar("002")
+        Dim menu = Formularios.Form11
+        Assert.True(menu.Visible)
+        ' Rows by module: Visor now denied; Licenciamiento is level 1's alone; the rest stay, restacked from the top.
+        Assert.Equal("False,True,True,True,True,True,False",
+                     String.Join(",", {menu.Panel1, menu.Panel2, menu.Panel3, menu.Panel4, menu.Panel5, menu.Panel6, menu.Panel7}.Select(Function(p) p.Visible)))
+        Assert.Equal(5, menu.Panel2.Top)
+        Assert.Equal(55, menu.Panel3.Top)
+    End Sub
+
+    <Fact>
+    Public Sub Form6_GuardaElUsuarioPorDefectoDeLaEstacion()
+        Dim bd = NuevaEmpresa()
+        Acciones("Form6") =
+            Sub(f)
+                Dim g = Formularios.Form6.MultiData
+                Dim fila = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Estacion").Value) = Conex.Estacion)
+                For Each c In {"Usuario por defecto", "Permite"}
+                    g.CurrentCell = fila.Cells(c)
+                    fila.Cells(c).Value = If(c = "Permite", CObj(True), "002")
+                    Evento(g, "OnCellEndEdit", New DataGridViewCellEventArgs(g.Columns(c).Index, fila.Index))
+                Next
+                Clic(Formularios.Form6.Button1)
+            End Sub
+        Clic(Formularios.Form5.Button2)
+
+        Dim t = Consultar(bd, "SELECT CodUsua, Resp FROM TelrevexPerLog WHERE Estacion = '" & Conex.Estacion & "'")
+        Assert.Equal("002|1", String.Join("|", t.Rows(0).ItemArray))
+        ' Form1's quick entry reads it back.
+        Assert.Equal("1 002", Permisologia.MostraPerLog())
+    End Sub
+End Class
