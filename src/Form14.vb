@@ -89,9 +89,9 @@ Public Class Form14
         Well("Descrip") = "Servicios"
         PS.Rows.Add(Well)
 
-        ComboBox1.DataSource = PS
         ComboBox1.ValueMember = "EsServ"
         ComboBox1.DisplayMember = "Descrip"
+        ComboBox1.DataSource = PS
     End Sub
 
     Sub CargarComboInstancias()
@@ -111,8 +111,7 @@ Public Class Form14
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        ' While ComboBox1 is being bound, DataSource is set before ValueMember. At that point
-        ' SelectedValue is the DataRowView itself, and this guard skips that event.
+        ' The guard skips an event raised while SelectedValue is still the DataRowView itself.
         If ComboBox1.SelectedValue.ToString <> "System.Data.DataRowView" Then
             ProdServ.EsServ = ComboBox1.SelectedValue.ToString
             ' EsServ is a String compared with 1, so VB converts it; "1" is the Servicios row from
@@ -1165,20 +1164,19 @@ Public Class Form14
                     EsExist = 0
                 End If
                 ' Rebinds with empty filters before the file's rows are appended. The grid is
-                ' restyled only after AgregarDatosExcel, so header matching sees the headers as
-                ' bound.
+                ' restyled first, so header matching sees the headers Button6 exports.
                 ServProd.DataSource = MostrarProdServMasivo("", "", "", ProdServ.EsServ, EsExist, True)
-
-                MsgError = AgregarDatosExcel(DT)
-
-                If MsgError <> Nothing Then
-                    Throw New ArgumentException(MsgError)
-                End If
 
                 If ProdServ.EsServ = "0" Then
                     VerGridProductos()
                 Else
                     VerGridServicios()
+                End If
+
+                MsgError = AgregarDatosExcel(DT)
+
+                If MsgError <> Nothing Then
+                    Throw New ArgumentException(MsgError)
                 End If
                 ActStyleDataG()
                 Prender()
@@ -1262,8 +1260,7 @@ Public Class Form14
                         Desc = Trim(columna.HeaderText.ToString)
                         IdTaxG = Trim(columna.Name.ToString)
                         ' Matching uses HeaderText as it stands when this runs, not the column
-                        ' Name. The grid was rebound just before this call, and
-                        ' VerGridProductos/VerGridServicios have not renamed the headers yet.
+                        ' Name: the headers VerGridProductos/VerGridServicios set.
                         If Port = Desc Then
                             If Desc <> "Codigo" And Desc <> "Descripción" Then
                                 IdTax = fil("Codigo").ToString

@@ -1,0 +1,180 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports ClosedXML.Excel
+
+''' <summary>Job 7: Cambio de Precios Masivos (Form14, Form16), undo/redo, report by e-mail, Excel.</summary>
+Public Class MasivoTests
+    Implements IDisposable
+
+    Private Function Abrir(Optional nivel As String = "1") As Form14
+        Ajustes.CodUsua = "001"
+        Ajustes.CodNivl = nivel
+        Dim f = Formularios.Form14
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Sub Aumentar(f As Form14, porc As String)
+        f.TextBox1.Text = porc
+        f.TextBox2.Text = porc
+        f.TextBox3.Text = porc
+        f.TextBox6.Text = porc
+        f.TextBox7.Text = porc
+        f.TextBox8.Text = porc
+        Respuestas.Enqueue(DialogResult.Yes)
+        Clic(f.Button2)
+        Respuestas.Enqueue(DialogResult.Yes)
+        Clic(f.Button4)
+    End Sub
+
+    Private Function Precios(bd As String, cod As String) As Decimal()
+        Dim r = Consultar(bd, "SELECT Precio1,Precio2,Precio3 FROM SAPROD WHERE CodProd='" & cod & "'").Rows(0)
+        Return {CDec(r(0)), CDec(r(1)), CDec(r(2))}
+    End Function
+
+    Private Function Codigos(f As Form14) As String()
+        Return f.ServProd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("CodItem").Value)).OrderBy(Function(c) c).ToArray()
+    End Function
+
+    ''' <summary>The stored mail whose body names the company, with its base64 parts decoded.</summary>
+    Private Function LeerCorreo(bd As String) As String
+        For Each a In Directory.GetFiles(Environment.GetEnvironmentVariable("TELREVEX_MAIL"), "*", SearchOption.AllDirectories)
+            Dim t = File.ReadAllText(a)
+            For Each m As Match In Regex.Matches(t, "base64\r?\n(?:.+\r?\n)*?\r?\n([A-Za-z0-9+/=\r\n]+)")
+                t &= Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value))
+            Next
+            If t.Contains("empresa: " & bd) Then Return t
+        Next
+        Return ""
+    End Function
+
+    <Fact>
+    Public Sub AumentoDel10_GuardaConControlZYEnviaReporte()
+        Dim bd = NuevaEmpresa()
+        Ajustes.EmpAct = bd
+        ' The report renderer reads the active stored connection, as Form2 saves it.
+        Dim f2 = Formularios.Form2
+        f2.TextBox1.Text = Servidor : f2.TextBox2.Text = bd : f2.TextBox3.Text = UsuarioSql
+        f2.TextBox4.Text = ClaveSql : f2.TextBox5.Text = bd : f2.ComboBox1.Text = "Venezuela"
+        CrearDirectorioConexiones()
+        InsertarRegConex()
+        Formularios.Form2 = Nothing
+        ' xunit runs a shadow copy of TELREVEX.exe: the report library goes beside it, as beside the program.
+        Dim so = Path.Combine(Path.GetDirectoryName(GetType(Form14).Assembly.Location), "libPrnReports.so")
+        If Not File.Exists(so) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libPrnReports.so"), so)
+        Ejecutar(bd, "INSERT INTO TelrevexEmail (Email,CC1,CC2,CO1,CO2) VALUES ('gerencia@comercialdemo.com','','','','')")
+        Dim f = Abrir()
+        Aumentar(f, "10")
+        Assert.Equal({88D, 83.6D, 79.2D}, Precios(bd, "0001"))
+        Assert.Equal({792D, 748D, 704D}, Precios(bd, "0003"))
+        Dim z = Consultar(bd, "SELECT Precio1,Precio1N,PrecioU1,PrecioU1N,CodMod,EsServ FROM TelrevexControlZ WHERE CodProd='0003'").Rows(0)
+        Assert.Equal({720D, 792D, 64D, 70.4D}, {CDec(z(0)), CDec(z(1)), CDec(z(2)), CDec(z(3))})
+        Assert.Equal("2", z(4).ToString)
+        Assert.Equal(4, CInt(Valor(bd, "SELECT COUNT(*) FROM TelrevexControlZ")))
+        Dim correo = LeerCorreo(bd)
+        Assert.Contains("To: gerencia@comercialdemo.com", correo)
+        Assert.Contains("Subject: Cambio de precios", correo)
+        Assert.Contains("%PDF-1.4", correo)
+        Assert.Contains("CAMBIO PRECIOS PROD TELREVEX", correo)
+        Assert.Contains("NumeroD = 000001", correo)
+    End Sub
+
+    <Fact>
+    Public Sub DeshacerYRehacer_RestauranPreciosViejosYNuevos()
+        Dim bd = NuevaEmpresa()
+        Dim f = Abrir()
+        Aumentar(f, "10")
+        Clic(f.Button7)
+        Assert.Equal({80D, 76D, 72D}, Precios(bd, "0001"))
+        Assert.False(f.Button7.Enabled)
+        Clic(f.Button8)
+        Assert.Equal({88D, 83.6D, 79.2D}, Precios(bd, "0001"))
+        Assert.Equal(88D, CDec(f.ServProd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("CodItem").Value) = "0001").Cells("Precio1").Value))
+    End Sub
+
+    <Fact>
+    Public Sub FiltroInstancia_MuestraLaInstanciaYSusHijas()
+        NuevaEmpresa()
+        Dim f = Abrir()
+        Assert.Equal({"0001", "0002", "0003", "0004"}, Codigos(f))
+        f.ComboBox2.Text = "VIVERES"
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ComboBox2, {EventArgs.Empty})
+        Assert.Equal({"0001", "0002", "0004"}, Codigos(f))
+        Assert.Equal("VIVERES, GRANOS", f.Label17.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Form25_ProveedorElegido_FiltraSusProductos()
+        NuevaEmpresa()
+        Dim f = Abrir()
+        Acciones("Form25") = Sub(x)
+                                 Dim p = CType(x, Form25)
+                                 p.MultiData.CurrentCell = p.MultiData.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "P002").Cells(0)
+                                 Clic(p.Button1)
+                             End Sub
+        Clic(f.Button5)
+        Assert.Equal("P002", f.TextBox4.Text)
+        Assert.Equal("QUIMICOS DEL NORTE C.A.", f.Label18.Text)
+        Assert.Equal({"0003"}, Codigos(f))
+    End Sub
+
+    <Fact>
+    Public Sub Form16_DecideLasColumnas_ConAutorizacionDeSupervisor()
+        Dim bd = NuevaEmpresa()
+        Dim f = Abrir("2")
+        Assert.True(f.ServProd.Columns("Precio1").Visible)
+        Acciones("Form8") = Sub(x)
+                                Dim a = CType(x, Form8)
+                                a.TextBox1.Text = "001"
+                                a.TextBox2.Text = "001"
+                                Clic(a.Button1)
+                            End Sub
+        Acciones("Form16") = Sub(x)
+                                 Dim s = CType(x, Form16)
+                                 s.P1.Value = False
+                                 s.Cost2.Value = False
+                                 Clic(s.Button1)
+                             End Sub
+        Clic(f.Button10)
+        Assert.False(f.ServProd.Columns("Precio1").Visible)
+        Assert.False(f.ServProd.Columns("CostPro").Visible)
+        Assert.True(f.ServProd.Columns("Precio2").Visible)
+        Assert.True(f.ServProd.Columns("CostAct").Visible)
+        Assert.Equal(0, CInt(Valor(bd, "SELECT EsPrecio1 FROM TelrevexConfigMasivo")))
+    End Sub
+
+    <Fact>
+    Public Sub ExcelExportadoEImportado_MuestraLosValoresDelArchivo()
+        NuevaEmpresa()
+        Dim f = Abrir()
+        Dim ruta = Path.Combine(Environment.CurrentDirectory, "Precios masivos de Productos.xlsx")
+        File.Delete(ruta)
+        ' Mono's file dialogs: the proposed name typed with its folder, then Save/Open.
+        Acciones("DialogForm") = Sub(d)
+                                     d.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx")).Text = ruta
+                                     Clic(CType(d.AcceptButton, Control))
+                                 End Sub
+        Clic(f.Button6)
+        Assert.Equal(ruta, f.SaveFileDialog1.FileName)
+        Using libro As New XLWorkbook(ruta)
+            Dim hoja = libro.Worksheet(1)
+            Assert.Equal("Codigo", hoja.Cell(1, 1).GetString())
+            Assert.Equal("Precio 1", hoja.Cell(1, 6).GetString())
+            Dim n = Enumerable.Range(2, 4).First(Function(i) hoja.Cell(i, 1).GetString() = "0002")
+            hoja.Cell(n, 6).Value = 155.5
+            libro.Save()
+        End Using
+        Clic(f.Button13)
+        Assert.Equal(ruta, f.OpenFileDialog1.FileName)
+        Assert.Equal({"0001", "0002", "0003", "0004"}, Codigos(f))
+        Dim fila = f.ServProd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("CodItem").Value) = "0002")
+        Assert.Equal(155.5D, CDec(fila.Cells("Precio1").Value))
+        Assert.Equal(132D, CDec(fila.Cells("Precio2").Value))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Formularios.Form14.Dispose()
+    End Sub
+End Class
