@@ -103,9 +103,9 @@ Public Class Form17
         ROW("EsServ") = "1"
         ROW("Descrip") = "Servicios"
         DT.Rows.Add(ROW)
-        ComboBox1.DataSource = DT
         ComboBox1.ValueMember = "EsServ"
         ComboBox1.DisplayMember = "Descrip"
+        ComboBox1.DataSource = DT
     End Sub
     Public Sub CargarComboInstancias()
         ProdServ.CodInst = ""
@@ -122,8 +122,7 @@ Public Class Form17
         ComboBox2.Text = "TODAS"
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        ' While DataSource is being bound, SelectedIndexChanged fires before ValueMember is set,
-        ' and SelectedValue is then the DataRowView itself. Those calls are skipped.
+        ' The guard skips an event raised while SelectedValue is still the DataRowView itself.
         If ComboBox1.SelectedValue.ToString <> "System.Data.DataRowView" Then
             ProdServ.EsServ = ComboBox1.SelectedValue.ToString()
             If CDbl(ProdServ.EsServ) = 1 Then
@@ -794,15 +793,16 @@ Public Class Form17
                 ' imports the matched rows into ServProd.DataSource.
                 ServProd.DataSource = MostrarProdServFactor("", "", "", ProdServ.EsServ, Existencia, True)
 
-                MsgError = AgregarDatosExcel(DT)
-                If Not MsgError = Nothing Then Throw New ArgumentException(MsgError)
-
-                ' The column layout is applied after the rows are loaded.
+                ' The column layout is applied first, so header matching sees the headers Button3 exports.
                 If ProdServ.EsServ = "0" Then
                     VerGridProductos()
                 Else
                     VerGridServicios()
                 End If
+
+                MsgError = AgregarDatosExcel(DT)
+                If Not MsgError = Nothing Then Throw New ArgumentException(MsgError)
+                ActStyleDataG()
 
                 Prender()
             End If
