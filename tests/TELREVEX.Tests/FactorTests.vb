@@ -21,9 +21,6 @@ Public Class FactorTests
         c.TextBox5.Text = bd
         CrearDirectorioConexiones()
         InsertarRegConex()
-        ' xunit runs a shadow copy of TELREVEX.exe; the report library must sit beside it, as it does beside the program.
-        Dim destino = Path.Combine(Path.GetDirectoryName(GetType(Form17).Assembly.Location), "libPrnReports.so")
-        If Not File.Exists(destino) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libPrnReports.so"), destino)
     End Sub
 
     ''' <summary>A stored mail with its base64 parts decoded.</summary>

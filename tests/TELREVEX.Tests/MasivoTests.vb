@@ -61,9 +61,6 @@ Public Class MasivoTests
         CrearDirectorioConexiones()
         InsertarRegConex()
         Formularios.Form2 = Nothing
-        ' xunit runs a shadow copy of TELREVEX.exe: the report library goes beside it, as beside the program.
-        Dim so = Path.Combine(Path.GetDirectoryName(GetType(Form14).Assembly.Location), "libPrnReports.so")
-        If Not File.Exists(so) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libPrnReports.so"), so)
         Ejecutar(bd, "INSERT INTO TelrevexEmail (Email,CC1,CC2,CO1,CO2) VALUES ('gerencia@comercialdemo.com','','','','')")
         Dim f = Abrir()
         Aumentar(f, "10")
