@@ -616,7 +616,8 @@ Public Class Form14
             Dim tbl As DataTable = ServProd.DataSource
             ' DataTable.GetChanges returns Nothing when no row is Modified. The grid is then
             ' unbound, and ActStyleDataG fails on the missing columns, which ends in the Catch
-            ' with the "no modifico" message.
+            ' with the "no modifico" message. The current row's pending edit is committed first.
+            ServProd.BindingContext(tbl).EndCurrentEdit()
             Dim tblMod As DataTable = tbl.GetChanges(DataRowState.Modified)
             ServProd.DataSource = tblMod
             Button3.Visible = True

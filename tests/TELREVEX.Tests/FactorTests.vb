@@ -177,4 +177,25 @@ Public Class FactorTests
             f.Dispose()
         End Try
     End Sub
+
+    ''' <summary>Form18 adds a rate to the history only when the factor changes: saving other settings with the same factor adds none.</summary>
+    <Fact>
+    Public Sub Factor_SinCambioEnForm18_NoRegistraTasa()
+        Dim bd = NuevaEmpresa()
+        Ejecutar(bd, "UPDATE TelrevexConfigFactor SET Factor=50")
+        Dim f = Abrir("001", "1")
+        Try
+            Dialogos.Acciones("Form18") = Sub(s)
+                                              Dim g = CType(s, Form18)
+                                              Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+                                              g.TextBox2.Text = "USD$"
+                                              Clic(g.Button1)
+                                          End Sub
+            Clic(f.Button8)
+            Assert.Equal("USD$", Valor(bd, "SELECT SimbFac FROM TelrevexConfigFactor").ToString())
+            Assert.Equal(0, CInt(Valor(bd, "SELECT COUNT(*) FROM TelrevexTasasDia")))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class

@@ -171,6 +171,51 @@ Public Class MasivoTests
         Assert.Equal(132D, CDec(fila.Cells("Precio2").Value))
     End Sub
 
+    ''' <summary>The first row, current since binding, edited by hand; its amount replicated to the whole column with "con Impuesto" (tax taken out row by row); all saved through Button1/Button3.</summary>
+    <Fact>
+    Public Sub EdicionManualYReplicar_GuardaLaPrimeraFilaYLasDemas()
+        Dim bd = NuevaEmpresa()
+        Dim f = Abrir()
+        Dim g = f.ServProd
+        g.CurrentCell = g.Rows(0).Cells("Precio1")
+        g.BeginEdit(True)
+        g.EditingControl.Text = "116"
+        g.EndEdit()
+        f.RadioButton2.Checked = True
+        Dim derecho As New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)
+        GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(g.Columns("Precio1").Index, 0, 5, 5, derecho)})
+        Dim todos = g.ContextMenuStrip.Items(0)
+        Assert.Equal("Replicar Monto a Toda la columna", todos.Text)
+        GetType(ToolStripItem).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(todos, {EventArgs.Empty})
+        Clic(f.Button1)
+        Respuestas.Enqueue(DialogResult.Yes)
+        Clic(f.Button3)
+        ' 0001 is exempt; the others have 16 % tax: 116 / 1,16.
+        Assert.Equal({116D, 100D, 100D, 100D}, {"0001", "0002", "0003", "0004"}.Select(Function(c) Precios(bd, c)(0)).ToArray())
+        Assert.Equal(4, CInt(Valor(bd, "SELECT COUNT(*) FROM TelrevexControlZ WHERE CodMod='2'")))
+    End Sub
+
+    ''' <summary>Services take their own branch (SASERV, log rows with EsServ 1, undo); "Es Monto" adds the amount instead of a percentage.</summary>
+    <Fact>
+    Public Sub Servicios_AumentoPorMonto_GuardaYDeshaceEnSaserv()
+        Dim bd = NuevaEmpresa()
+        Dim f = Abrir()
+        f.ComboBox1.SelectedIndex = 1
+        Respuestas.Enqueue(DialogResult.Yes)
+        f.CheckBox1.Checked = True
+        f.TextBox1.Text = "50"
+        f.TextBox2.Text = "10"
+        Respuestas.Enqueue(DialogResult.Yes)
+        Clic(f.Button2)
+        Respuestas.Enqueue(DialogResult.Yes)
+        Clic(f.Button4)
+        Dim serv = Function() Consultar(bd, "SELECT Precio1,Precio2,Precio3,Costo FROM SASERV WHERE CodServ='S001'").Rows(0).ItemArray.Select(Function(v) CDec(v)).ToArray()
+        Assert.Equal({850D, 792D, 640D, 400D}, serv())
+        Assert.Equal(2, CInt(Valor(bd, "SELECT COUNT(*) FROM TelrevexControlZ WHERE EsServ=1")))
+        Clic(f.Button7)
+        Assert.Equal({800D, 720D, 640D, 400D}, serv())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Formularios.Form14.Dispose()
     End Sub
