@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Job 10: Auditoria (Form9) lists what Form5 and Form14 leave in the audit log, filtered by dates.</summary>
 Public Class AuditoriaTests
     Implements IDisposable
@@ -17,11 +15,7 @@ Public Class AuditoriaTests
         Dim f = Formularios.Form5
         f.Show()
         Application.DoEvents()
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith("2 "))
-        Dim nodo = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = modulo)
-        f.TreeView2.SelectedNode = nodo
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.TreeView2, {New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Right, 1, 0, 0)})
-        f.TreeView2.ContextMenuStrip.Items(1).PerformClick()
+        Negar(f, "2", modulo)
         Formularios.Form5 = Nothing
     End Sub
 

@@ -49,9 +49,55 @@ Friend Module Entorno
         Return bd
     End Function
 
-    ''' <summary>Clicks a control as a user would, also on a form that is not shown.</summary>
+    ''' <summary>Raises a control's event through its On... method, as a user's action does, also on a form that is not shown.</summary>
+    Public Sub Evento(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks a control as a user would (PerformClick does nothing on hidden forms).</summary>
     Public Sub Clic(c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Evento(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Signs in through Form1's Button1 (user code = password); with actualizar, answers Yes to the install question.</summary>
+    Public Sub Ingresar(usuario As String, Optional actualizar As Boolean = False)
+        If actualizar Then Respuestas.Enqueue(DialogResult.Yes)
+        Formularios.Form11 = Nothing
+        Formularios.Form1.TextBox1.Text = usuario
+        Formularios.Form1.TextBox2.Text = usuario
+        Clic(Formularios.Form1.Button1)
+    End Sub
+
+    ''' <summary>Stores the company's connection as Form2's save does; the report printer reads it.</summary>
+    Public Sub GuardarConexion(bd As String)
+        Dim f2 = Formularios.Form2
+        f2.TextBox1.Text = Servidor : f2.TextBox2.Text = bd : f2.TextBox3.Text = UsuarioSql
+        f2.TextBox4.Text = ClaveSql : f2.TextBox5.Text = bd : f2.ComboBox1.Text = "Venezuela"
+        CrearDirectorioConexiones()
+        InsertarRegConex()
+        Formularios.Form2 = Nothing
+    End Sub
+
+    ''' <summary>The mail the local SMTP server stored for the company (its name is in the body), base64 parts decoded; "" if none.</summary>
+    Public Function CorreoRecibido(bd As String) As String
+        For Each a In IO.Directory.GetFiles(Environment.GetEnvironmentVariable("TELREVEX_MAIL"), "*", IO.SearchOption.AllDirectories)
+            Dim t = File.ReadAllText(a)
+            For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(t, "base64\r?\n(?:.+\r?\n)*?\r?\n([A-Za-z0-9+/=\r\n]+)")
+                t &= Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value))
+            Next
+            If t.Contains("empresa: " & bd) Then Return t
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>In Form5, picks the level group in the left tree, right-clicks the module and chooses "No Permite Acceso".</summary>
+    Public Sub Negar(f As Form5, nivel As String, modulo As String)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith(nivel & " "))
+        Dim nodo = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = modulo)
+        f.TreeView2.SelectedNode = nodo
+        Evento(f.TreeView2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Right, 1, 0, 0))
+        f.TreeView2.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "No Permite Acceso").PerformClick()
         Application.DoEvents()
     End Sub
 

@@ -11,24 +11,6 @@ Public Class FactorTests
         Return f
     End Function
 
-    ''' <summary>Stores the company's connection as Form2 does; the report printer reads it.</summary>
-    Private Sub GuardarConexion(bd As String)
-        Dim c = Formularios.Form2
-        c.TextBox1.Text = Servidor
-        c.TextBox2.Text = bd
-        c.TextBox3.Text = UsuarioSql
-        c.TextBox4.Text = ClaveSql
-        c.TextBox5.Text = bd
-        CrearDirectorioConexiones()
-        InsertarRegConex()
-    End Sub
-
-    ''' <summary>A stored mail with its base64 parts decoded.</summary>
-    Private Function Leer(correo As String) As String
-        Return correo & String.Concat(Text.RegularExpressions.Regex.Matches(correo, "base64\r?\n(?:[^\r\n]+\r?\n)*\r?\n([A-Za-z0-9+/=\r\n]+)").Cast(Of Text.RegularExpressions.Match).
-            Select(Function(m) Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value))))
-    End Function
-
     Private Function Dec(bd As String, sql As String) As Decimal
         Return Convert.ToDecimal(Valor(bd, sql))
     End Function
@@ -86,9 +68,8 @@ Public Class FactorTests
             Assert.Equal("Tasa actual 50.00", historia)
 
             ' The mail of this company (its name is in the body), with the report PDF attached.
-            Dim correo = Directory.GetFiles(Environment.GetEnvironmentVariable("TELREVEX_MAIL"), "*", SearchOption.AllDirectories).
-                Select(Function(a) Leer(File.ReadAllText(a))).FirstOrDefault(Function(t) t.Contains("empresa: " & bd))
-            Assert.NotNull(correo)
+            Dim correo = CorreoRecibido(bd)
+            Assert.NotEqual("", correo)
             Assert.Contains("Subject: Cambio de precios en Factor", correo)
             Assert.Contains("CAMBIO FACTOR PROD TELREVEX", correo)
             Assert.Contains("Actual.  50.00", correo)

@@ -2,14 +2,6 @@
 Public Class InstalacionTests
     Private Const Pregunta As String = "¿Desea actualizar a la nueva versión 1.3.7?"
 
-    Private Sub Ingresar(usuario As String, Optional actualizar As Boolean = False)
-        If actualizar Then Respuestas.Enqueue(DialogResult.Yes)
-        Formularios.Form11 = Nothing
-        Formularios.Form1.TextBox1.Text = usuario
-        Formularios.Form1.TextBox2.Text = usuario
-        Clic(Formularios.Form1.Button1)
-    End Sub
-
     ''' <summary>Row counts of every table and view of the company database, plus the rows of the program's own tables.</summary>
     Private Function Foto(bd As String) As String
         Dim sb As New Text.StringBuilder

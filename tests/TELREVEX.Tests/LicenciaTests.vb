@@ -2,11 +2,6 @@
 Public Class LicenciaTests
     Private Const Rechazo As String = "Licencia no válida: serial "
 
-    Private Sub DobleClic(c As Control)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     Private Function AbrirMenu() As Form11
         Formularios.Form11 = Nothing
         Formularios.Form11.Show()
@@ -91,7 +86,7 @@ Public Class LicenciaTests
                                              f8.TextBox1.Text = cu : f8.TextBox2.Text = cu
                                              Clic(f8.Button1)
                                          End Sub
-            DobleClic(f.PictureBox2)
+            Evento(f.PictureBox2, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(1, ConAcceso)
             If u = "002" Then Assert.False(Visto("Datos licencia SAINT"))
         Next
@@ -110,7 +105,7 @@ Public Class LicenciaTests
                                                Clic(v.Controls.OfType(Of Button).First(Function(b) b.Text = "A"))
                                                Clic(v.Controls.OfType(Of Button).First(Function(b) b.Text = "Aceptar"))
                                            End Sub
-        DobleClic(f.TextBox2)
+        Evento(f.TextBox2, "OnDoubleClick", EventArgs.Empty)
         Assert.Equal("xa", f.TextBox2.Text)
     End Sub
 End Class

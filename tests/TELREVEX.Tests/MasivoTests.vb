@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Text.RegularExpressions
 Imports ClosedXML.Excel
 
 ''' <summary>Job 7: Cambio de Precios Masivos (Form14, Form16), undo/redo, report by e-mail, Excel.</summary>
@@ -38,29 +37,11 @@ Public Class MasivoTests
         Return f.ServProd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("CodItem").Value)).OrderBy(Function(c) c).ToArray()
     End Function
 
-    ''' <summary>The stored mail whose body names the company, with its base64 parts decoded.</summary>
-    Private Function LeerCorreo(bd As String) As String
-        For Each a In Directory.GetFiles(Environment.GetEnvironmentVariable("TELREVEX_MAIL"), "*", SearchOption.AllDirectories)
-            Dim t = File.ReadAllText(a)
-            For Each m As Match In Regex.Matches(t, "base64\r?\n(?:.+\r?\n)*?\r?\n([A-Za-z0-9+/=\r\n]+)")
-                t &= Text.Encoding.UTF8.GetString(Convert.FromBase64String(m.Groups(1).Value))
-            Next
-            If t.Contains("empresa: " & bd) Then Return t
-        Next
-        Return ""
-    End Function
-
     <Fact>
     Public Sub AumentoDel10_GuardaConControlZYEnviaReporte()
         Dim bd = NuevaEmpresa()
         Ajustes.EmpAct = bd
-        ' The report renderer reads the active stored connection, as Form2 saves it.
-        Dim f2 = Formularios.Form2
-        f2.TextBox1.Text = Servidor : f2.TextBox2.Text = bd : f2.TextBox3.Text = UsuarioSql
-        f2.TextBox4.Text = ClaveSql : f2.TextBox5.Text = bd : f2.ComboBox1.Text = "Venezuela"
-        CrearDirectorioConexiones()
-        InsertarRegConex()
-        Formularios.Form2 = Nothing
+        GuardarConexion(bd)
         Ejecutar(bd, "INSERT INTO TelrevexEmail (Email,CC1,CC2,CO1,CO2) VALUES ('gerencia@comercialdemo.com','','','','')")
         Dim f = Abrir()
         Aumentar(f, "10")
@@ -70,7 +51,7 @@ Public Class MasivoTests
         Assert.Equal({720D, 792D, 64D, 70.4D}, {CDec(z(0)), CDec(z(1)), CDec(z(2)), CDec(z(3))})
         Assert.Equal("2", z(4).ToString)
         Assert.Equal(4, CInt(Valor(bd, "SELECT COUNT(*) FROM TelrevexControlZ")))
-        Dim correo = LeerCorreo(bd)
+        Dim correo = CorreoRecibido(bd)
         Assert.Contains("To: gerencia@comercialdemo.com", correo)
         Assert.Contains("Subject: Cambio de precios", correo)
         Assert.Contains("%PDF-1.4", correo)

@@ -1,29 +1,5 @@
-Imports System.Reflection
-
 ''' <summary>Jobs 5 and 9: module rights per level (Form5) shape the menu (Form11); a station's default user (Form6).</summary>
 Public Class PermisosTests
-    Private Sub Ingresar(usuario As String)
-        Formularios.Form11 = Nothing
-        Formularios.Form1.TextBox1.Text = usuario
-        Formularios.Form1.TextBox2.Text = usuario
-        Clic(Formularios.Form1.Button1)
-    End Sub
-
-    Private Sub Evento(c As Control, metodo As String, e As EventArgs)
-        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Picks the level group in the left tree, then right-clicks the module and chooses "No Permite Acceso".</summary>
-    Private Sub Negar(f As Form5, nivel As String, modulo As String)
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith(nivel & " "))
-        Dim nodo = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = modulo)
-        f.TreeView2.SelectedNode = nodo
-        Evento(f.TreeView2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Right, 1, 0, 0))
-        f.TreeView2.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "No Permite Acceso").PerformClick()
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub Form5_NegarModulo_LoOcultaEnElMenuDelNivel_YAudita()
         Dim bd = NuevaEmpresa()
