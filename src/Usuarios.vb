@@ -8,8 +8,8 @@ Module Usuarios
     Public CodNivel As Integer
 
     ''' <summary>
-    ''' Users with CodUsua, Descrip, CodNivl and DesNivl. An empty Usuario lists every user, an
-    ''' empty Nivel every level.
+    ''' Users with CodUsua, Descrip, CodNivl and DesNivl. An empty Usuario lists every user; every
+    ''' caller passes an empty Nivel.
     ''' </summary>
     Public Function MostrarUsuarios(ByVal Usuario As String, ByVal Nivel As String) As DataTable
         Try
@@ -22,10 +22,6 @@ Module Usuarios
             Using adp As New SqlDataAdapter(cmd)
                 adp.Fill(Data)
             End Using
-            If Nivel & "" <> "" Then
-                Data.DefaultView.RowFilter = "CodNivl = " & Val(Nivel)
-                Return Data.DefaultView.ToTable
-            End If
             Return Data
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al mostrar usuarios", MessageBoxButtons.OK, MessageBoxIcon.Error)
