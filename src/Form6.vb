@@ -12,7 +12,6 @@ Public Class Form6
     Sub VerEstaciones()
         Dim cbo As DataGridViewComboBoxColumn = New DataGridViewComboBoxColumn
         With cbo
-            MultiData.Columns.Add(cbo)
             .Name = "Usuario por defecto"
             .Width = 300
             .DisplayIndex = 3
@@ -21,6 +20,8 @@ Public Class Form6
             cbo.DataSource = Usuarios.MostrarUsuarios(Resp, "")
             cbo.ValueMember = "CodUsua"
             cbo.DisplayMember = "Descrip"
+            ' Added once its list is set, so the rows the grid already holds get cells that offer it.
+            MultiData.Columns.Add(cbo)
         End With
         Dim cbo2 As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn
         With cbo2
@@ -59,10 +60,10 @@ Public Class Form6
         'Despues de cambiar el cbo se hace la asignacion del dato
         Dim filaSelected As DataGridViewRow = MultiData.CurrentRow
         Dim Cuenta As String
-        ' The combo's value is CodUsua (its ValueMember), so the hidden CodUsua cell gets the
-        ' code, not the description.
+        ' The hidden CodUsua cell gets the code, not the description, whichever of the two the
+        ' combo left as its value.
         If MultiData.Columns(e.ColumnIndex).Name = "Usuario por defecto" Then
-            Cuenta = Convert.ToString(filaSelected.Cells("Usuario por defecto").Value)
+            Cuenta = Convert.ToString(BuscarUsuario("Descrip", filaSelected.Cells("Usuario por defecto").Value, "CodUsua"))
             filaSelected.Cells("CodUsua").Value = Cuenta
         End If
         Select Case e.ColumnIndex
@@ -79,6 +80,24 @@ Public Class Form6
                 End If
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Mono's combo cells show their value as it is and keep the picked item's text: the user's
+    ''' code is shown by its name, and the name picked is stored as its code.
+    ''' </summary>
+    Private Sub MultiData_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles MultiData.CellFormatting
+        If MultiData.Columns(e.ColumnIndex).Name = "Usuario por defecto" Then
+            e.Value = BuscarUsuario("CodUsua", e.Value, "Descrip")
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    Private Function BuscarUsuario(Campo As String, Valor As Object, Resultado As String) As Object
+        For Each Fila As DataRow In CType(MultiData.Columns("Usuario por defecto"), DataGridViewComboBoxColumn).DataSource.Rows
+            If Fila(Campo).ToString = Convert.ToString(Valor) Then Return Fila(Resultado)
+        Next
+        Return Valor
+    End Function
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         Me.Close()

@@ -15,6 +15,11 @@ Public Class Form9
         AudiData.Columns("FechaCaso").DefaultCellStyle.Format = "dd/MM/yyyy HH:mm"
         AudiData.Columns("NroCaso").FillWeight = 40
         AudiData.Columns("Caso").FillWeight = 300
+        ' Fecha and Caso take the width of their text and the other columns share what is left by
+        ' FillWeight; setting AutoSizeMode lays the grid out again, which FillWeight alone doesn't
+        ' under Mono.
+        AudiData.Columns("FechaCaso").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        AudiData.Columns("Caso").AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
     End Sub
     ''' <summary>
     ''' Filtra entre las dos fechas, ambos dias incluidos (MostrarAudiFiltrado agrega las horas).

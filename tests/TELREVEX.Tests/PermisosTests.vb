@@ -36,14 +36,27 @@ Public Class PermisosTests
             Sub(f)
                 Dim g = Formularios.Form6.MultiData
                 Dim fila = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Estacion").Value) = Conex.Estacion)
-                For Each c In {"Usuario por defecto", "Permite"}
-                    g.CurrentCell = fila.Cells(c)
-                    fila.Cells(c).Value = If(c = "Permite", CObj(True), "002")
-                    Evento(g, "OnCellEndEdit", New DataGridViewCellEventArgs(g.Columns(c).Index, fila.Index))
-                Next
+                ' The user opens the row's drop-down and picks SUPERVISOR from what it offers.
+                g.CurrentCell = fila.Cells("Usuario por defecto")
+                g.BeginEdit(True)
+                Dim lista = DirectCast(g.EditingControl, ComboBox)
+                lista.SelectedIndex = lista.Items.Cast(Of DataRowView).ToList.FindIndex(Function(r) CStr(r("Descrip")) = "SUPERVISOR")
+                g.EndEdit()
+                g.CurrentCell = fila.Cells("Permite")
+                fila.Cells("Permite").Value = True
+                Evento(g, "OnCellEndEdit", New DataGridViewCellEventArgs(g.Columns("Permite").Index, fila.Index))
                 Clic(Formularios.Form6.Button1)
             End Sub
         Clic(Formularios.Form5.Button2)
+        Dim mostrado As Object = Nothing
+        Acciones("Form6") =
+            Sub(f)
+                Dim g = Formularios.Form6.MultiData
+                mostrado = g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Estacion").Value) = Conex.Estacion).Cells("Usuario por defecto").FormattedValue
+                f.Close()
+            End Sub
+        Clic(Formularios.Form5.Button2)
+        Assert.Equal("SUPERVISOR", mostrado)
 
         Dim t = Consultar(bd, "SELECT CodUsua, Resp FROM TelrevexPerLog WHERE Estacion = '" & Conex.Estacion & "'")
         Assert.Equal("002|1", String.Join("|", t.Rows(0).ItemArray))
