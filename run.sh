@@ -34,7 +34,7 @@ case "${1:-}" in
     build tests/TELREVEX.Tests/TELREVEX.Tests.vbproj || exit 1
     services || exit 1
     export TELREVEX_MAIL="$RUN/mail"
-    xvfb-run -a dotnet test --no-build -nologo tests/TELREVEX.Tests/TELREVEX.Tests.vbproj \
+    xvfb-run -a -e "$RUN/xvfb.log" dotnet test --no-build -nologo tests/TELREVEX.Tests/TELREVEX.Tests.vbproj \
       --logger "console;verbosity=normal" --logger "trx;LogFileName=$RUN/tests.trx" "${@:2}"
     ;;
   start)

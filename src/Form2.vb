@@ -4,6 +4,9 @@ Imports System.ComponentModel
 ''' database so renaming (ModificarEmpConex) reaches it even after the fields are edited.
 ''' </summary>
 Public Class Form2
+    ''' <summary>True once Button1 has stored and activated a connection.</summary>
+    Private Guardada As Boolean
+
     Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ComboBox1.SelectedIndex = 0
         If Not IO.File.Exists(Dir_ConexApp) Then Exit Sub
@@ -43,6 +46,7 @@ Public Class Form2
         My.Settings.Save()
         Enviar_Correo_Installer()
         Form1.VerEmpresasActivas()
+        Guardada = True
         Close()
     End Sub
 
@@ -64,10 +68,15 @@ Public Class Form2
 
     ''' <summary>
     ''' Form1 opens this form modally; the menu (Form11) shows it and hides itself, so closing
-    ''' brings the menu back.
+    ''' brings the menu back. After a save the active company has changed, so, as whenever it
+    ''' changes, Form1 takes over: the user signs in there (which installs a new company) and gets
+    ''' that company's menu; the old company's menu is let go.
     ''' </summary>
     Private Sub Form2_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-        If Not Modal Then
+        If Not Modal And Guardada Then
+            Form1.Show()
+            Form11.Dispose()
+        ElseIf Not Modal Then
             Form11.Show()
             Form11.OculBTN()
         End If

@@ -84,6 +84,39 @@ Public Class ConexionesTests
     End Sub
 
     <Fact>
+    Public Sub DesdeElMenu_EmpresaNueva_VuelveAForm1_YAlIngresarSeInstalaYAbreSuMenu()
+        Dim bdB = NuevaEmpresa(instalar:=False)
+        Dim bdA = NuevaEmpresa()
+        GuardarConexion(bdA)
+        Ingresar("001")
+        Dim menu = Formularios.Form11
+        Assert.True(menu.Visible)
+        ' The licence refuses, so the menu's buttons are disabled: Conexión is driven directly.
+        Clic(menu.Button9)
+        Dim f2 = Formularios.Form2
+        f2.TextBox1.Text = Servidor : f2.TextBox2.Text = bdB
+        f2.TextBox3.Text = UsuarioSql : f2.TextBox4.Text = ClaveSql
+        f2.TextBox5.Text = "B " & bdB : f2.ComboBox1.Text = "Venezuela"
+        Dim f1 = Formularios.Form1
+        Clic(f2.Button1)
+
+        ' No menu is left for the new company and nothing read its rights.
+        Assert.True(menu.IsDisposed)
+        Assert.DoesNotContain(Mensajes, Function(m) m.ToUpper.Contains("PERMOD"))
+        ' Form1 takes over with both companies, the new one chosen. Shown here for the first time,
+        ' it runs its start check, which the shipped date fails.
+        Assert.True(Visto("Esta versión esta vencida"))
+        Assert.Equal("B " & bdB, f1.ComboBox1.Text)
+        Assert.Contains(bdA, f1.ComboBox1.Items.Cast(Of DataRowView).Select(Function(r) r("Descrip").ToString))
+
+        Ingresar("001", actualizar:=True)
+        Assert.True(Visto("¿Desea actualizar a la nueva versión 1.3.7?"))
+        Assert.True(Formularios.Form11.Visible)
+        Assert.True(Formularios.Form11.Panel1.Visible)
+        Assert.Equal(7, CInt(Valor(bdB, "SELECT COUNT(*) FROM TelrevexMod")))
+    End Sub
+
+    <Fact>
     Public Sub Form3_BorraLaSeleccionada()
         Dim bdA = NuevaEmpresa()
         Guardar(bdA, "A " & bdA)
