@@ -73,10 +73,12 @@ Public Class Form2
     ''' that company's menu; the old company's menu is let go.
     ''' </summary>
     Private Sub Form2_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
-        If Not Modal And Guardada Then
-            Form1.Show()
-            Form11.Dispose()
-        ElseIf Not Modal Then
+        If Not Modal Then
+            If Guardada Then
+                Form1.Show()
+                Form11.Dispose()
+                Exit Sub
+            End If
             Form11.Show()
             Form11.OculBTN()
         End If
