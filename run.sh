@@ -34,8 +34,15 @@ case "${1:-}" in
     build tests/TELREVEX.Tests/TELREVEX.Tests.vbproj || exit 1
     services || exit 1
     export TELREVEX_MAIL="$RUN/mail"
-    xvfb-run -a -e "$RUN/xvfb.log" dotnet test --no-build -nologo tests/TELREVEX.Tests/TELREVEX.Tests.vbproj \
-      --logger "console;verbosity=normal" --logger "trx;LogFileName=$RUN/tests.trx" "${@:2}"
+    # Now and then the test host can't open the display xvfb-run made (cause not found); such a
+    # run, failed before any test ran, starts again on another display.
+    for try in 1 2 3; do
+      xvfb-run -a -n $((100 + RANDOM % 800)) -e "$RUN/xvfb.log" dotnet test --no-build -nologo tests/TELREVEX.Tests/TELREVEX.Tests.vbproj \
+        --logger "console;verbosity=normal" --logger "trx;LogFileName=$RUN/tests.trx" "${@:2}"
+      rc=$?
+      grep -q "Could not open display" "$RUN/tests.trx" 2>/dev/null || break
+    done
+    exit $rc
     ;;
   start)
     build src/TELREVEX.vbproj || exit 1
