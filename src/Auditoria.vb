@@ -96,6 +96,10 @@ Module Auditoria
         Catch ex As Exception
             MsgBox("Error al ejecutar Query MostrarAuditoria!", MsgBoxStyle.Exclamation, "Alerta de comando")
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -105,9 +109,9 @@ Module Auditoria
             cmd = New SqlClient.SqlCommand("Use TELREVEX
                                   SELECT * FROM TelrevexAudi WHERE FechaCaso between @Desde AND @Hasta ORDER BY FechaCaso DESC")
             ' The time suffixes stretch the day-only inputs so BETWEEN starts at midnight of the
-            ' first day and reaches 23:59 of the last.
+            ' first day and reaches the last instant of the last.
             cmd.Parameters.AddWithValue("@Desde", Fdesde.Fdesde & " 00:00")
-            cmd.Parameters.AddWithValue("@Hasta", Fhasta.Fhasta & " 23:59")
+            cmd.Parameters.AddWithValue("@Hasta", Fhasta.Fhasta & " 23:59:59.997")
             cmd.Connection = cnn
             If cmd.ExecuteNonQuery() Then
                 Using Dt_Audi As New DataTable
@@ -121,6 +125,10 @@ Module Auditoria
         Catch ex As Exception
             MsgBox("Error al ejecutar Query MostrarAuditoria!", MsgBoxStyle.Exclamation, "Alerta de comando")
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 

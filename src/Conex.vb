@@ -153,7 +153,7 @@ Module Conex
             Next
 
             Dim Filtros() As DataRow
-            Filtros = DtCon.Select("CadConex='" & Cadena & "' AND App='TELREVEX'")
+            Filtros = DtCon.Select("CadConex='" & Replace(Cadena, "'", "''") & "' AND App='TELREVEX'")
             For Each filtro As DataRow In Filtros
                 filtro.SetField(iColstatus, "1") ' Modificamos status
             Next
@@ -216,7 +216,7 @@ Module Conex
     ''' <summary>
     ''' Writes a header line of column names, then one line per row. Each field is encrypted on its
     ''' own and joined with a plain "|" so MostrarConexiones can split before decrypting. When the
-    ''' table has no rows the file is not rewritten.
+    ''' table has no rows the file is made anew with the header alone.
     ''' </summary>
     Public Sub GuardarTablaEnTxT(ByRef DataTable As DataTable)
         Try
@@ -242,6 +242,9 @@ Module Conex
                     ' next read.
                     SW.Write(Encriptacion.Encriptar(DataTable.Rows(DataTable.Rows.Count - 1)(DataTable.Columns.Count - 1).ToString))
                 End Using
+            Else
+                File.Delete(Dir_ConexApp)
+                CrearDirectorioConexiones()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al guardar Tabla en TxT_Conex", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
@@ -341,7 +344,7 @@ Module Conex
         Try
             Dim DtCon As DataTable = MostrarConexiones()
             Dv = New DataView(DtCon)
-            Dv.RowFilter = "CadConex ='" & Cadena.Cadena & "' AND App='TELREVEX'"
+            Dv.RowFilter = "CadConex ='" & Replace(Cadena.Cadena, "'", "''") & "' AND App='TELREVEX'"
             Return Dv.ToTable
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al mostrar conexión activa", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
@@ -376,7 +379,7 @@ Module Conex
             Dim Filtros() As DataRow
             ' Renames every TELREVEX connection whose database name equals Form2.Label7, whatever its
             ' server.
-            Filtros = DtCon.Select("DesBD='" & Form2.Label7.Text & "' AND App='TELREVEX'")
+            Filtros = DtCon.Select("DesBD='" & Replace(Form2.Label7.Text, "'", "''") & "' AND App='TELREVEX'")
             For Each filtro As DataRow In Filtros
                 filtro.SetField(iColstatus, Form2.TextBox5.Text) ' Modificamos descripción
             Next
@@ -396,7 +399,7 @@ Module Conex
                     If Form3.Conexiones.Rows(i).Selected Then
                         cs = Convert.ToString(Form3.Conexiones.Rows(i).Cells("CadConex").Value)
                         Dim dt As DataTable = MostrarConexiones()
-                        For Each row As DataRow In dt.Select("CadConex ='" & cs & "' AND App='TELREVEX'")
+                        For Each row As DataRow In dt.Select("CadConex ='" & Replace(cs, "'", "''") & "' AND App='TELREVEX'")
                             dt.Rows.Remove(row)
                         Next
                         dt.AcceptChanges()
@@ -538,6 +541,10 @@ Module Conex
         Catch ex As Exception
             MsgBox("Error al ejecutar Query Mostrar Instal", MsgBoxStyle.Information, "Alerta de comando")
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -557,6 +564,10 @@ Module Conex
         Catch ex As Exception
             MsgBox("Error al ejecutar Query Mostrar SACONF", MsgBoxStyle.Information, "Alerta de comando")
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -645,6 +656,10 @@ Module Conex
         Catch ex As Exception
             MsgBox("Error al mostrar regiones de SACONF", MsgBoxStyle.Information, "Alerta de comando")
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -683,6 +698,10 @@ Module Conex
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al ejecutar Query Mostrar DMXPARAM", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -690,41 +709,49 @@ Module Conex
         Conexion()
         Dim Cadena As String = "select MesCurso from SACONF"
         Dim cmd As SqlCommand = New SqlCommand(Cadena, cnn)
-        Dim rd As SqlDataReader = cmd.ExecuteReader
-        If rd.Read Then
-            Dim Valor As String = rd("MesCurso").ToString
-            ' MesCurso is read as year in characters 1-4 and month in characters 5-6. The saved
-            ' setting keeps the raw value.
-            Dim Año As String = Mid(Valor, 1, 4)
-            Dim Mes As String = Mid(Valor, 5, 2)
-            If Mes = "01" Then
-                Mes = "ENERO"
-            ElseIf Mes = "02" Then
-                Mes = "FEBRERO"
-            ElseIf Mes = "03" Then
-                Mes = "MARZO"
-            ElseIf Mes = "04" Then
-                Mes = "ABRIL"
-            ElseIf Mes = "05" Then
-                Mes = "MAYO"
-            ElseIf Mes = "06" Then
-                Mes = "JUNIO"
-            ElseIf Mes = "07" Then
-                Mes = "JULIO"
-            ElseIf Mes = "08" Then
-                Mes = "AGOSTO"
-            ElseIf Mes = "09" Then
-                Mes = "SEPTIEMBRE"
-            ElseIf Mes = "10" Then
-                Mes = "OCTUBRE"
-            ElseIf Mes = "11" Then
-                Mes = "NOVIEMBRE"
-            ElseIf Mes = "12" Then
-                Mes = "DICIEMBRE"
+        Try
+            Dim rd As SqlDataReader = cmd.ExecuteReader
+            If rd.Read Then
+                Dim Valor As String = rd("MesCurso").ToString
+                ' MesCurso is read as year in characters 1-4 and month in characters 5-6. The saved
+                ' setting keeps the raw value.
+                Dim Año As String = Mid(Valor, 1, 4)
+                Dim Mes As String = Mid(Valor, 5, 2)
+                If Mes = "01" Then
+                    Mes = "ENERO"
+                ElseIf Mes = "02" Then
+                    Mes = "FEBRERO"
+                ElseIf Mes = "03" Then
+                    Mes = "MARZO"
+                ElseIf Mes = "04" Then
+                    Mes = "ABRIL"
+                ElseIf Mes = "05" Then
+                    Mes = "MAYO"
+                ElseIf Mes = "06" Then
+                    Mes = "JUNIO"
+                ElseIf Mes = "07" Then
+                    Mes = "JULIO"
+                ElseIf Mes = "08" Then
+                    Mes = "AGOSTO"
+                ElseIf Mes = "09" Then
+                    Mes = "SEPTIEMBRE"
+                ElseIf Mes = "10" Then
+                    Mes = "OCTUBRE"
+                ElseIf Mes = "11" Then
+                    Mes = "NOVIEMBRE"
+                ElseIf Mes = "12" Then
+                    Mes = "DICIEMBRE"
+                End If
+                My.Settings.MesCurso = Valor
+                My.Settings.Save()
             End If
-            My.Settings.MesCurso = Valor
-            My.Settings.Save()
-        End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error al consultar mes en curso", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
+        End Try
     End Sub
 
     Sub MostrarImagenEmpresa()
@@ -742,6 +769,10 @@ Module Conex
             End If
         Catch ex As Exception
             ImagEmp = Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Sub
 
@@ -786,6 +817,7 @@ Module Conex
                 Else
                     CadConex = Nothing
                 End If
+                VCnn.Close()
             Else
                 CadConex = Nothing
             End If

@@ -63,6 +63,10 @@ Module Email_Installer
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al ejecutar Query Mostrar Email (Mod Email_Installer)", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 
@@ -90,7 +94,10 @@ Module Email_Installer
             EmailSaint.Password = PWD
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al ver configuracion de email", MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
 
     End Sub
@@ -178,7 +185,7 @@ Module Email_Installer
     End Function
     Public Function ValidarCampo_Mail(ByVal sMail As String) As String
         Try
-            If (Not System.Text.RegularExpressions.Regex.IsMatch(sMail, "^[_a-z0-9-.]+(\.[_a-z0-9-]+)*@[a-z0-9-]+(\.[a-z0-9-]+)*(\.[a-z]{2,4})$")) Then
+            If (Not System.Text.RegularExpressions.Regex.IsMatch(sMail, "^[_a-z0-9-.]+(\.[_a-z0-9-]+)*@[a-z0-9-]+(\.[a-z0-9-]+)*(\.[a-z]{2,})$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)) Then
                 Return "Dirección de correo electronico no valida," & vbCrLf & "El correo debe tener el formato: nombre@dominio.com, " & vbCrLf & "Por favor seleccione un correo valido"
             Else
                 Return "1"
@@ -340,8 +347,9 @@ Module Email_Installer
             smtp.Send(correo)
             correo.Attachments.Dispose()
             RespCorreo = "1"
-        Catch ex As SmtpException
+        Catch ex As Exception
             correo.Attachments.Dispose()
+            If Adjunto IsNot Nothing Then Adjunto.Dispose()
             RespCorreo = ex.Message
 
         End Try

@@ -5,6 +5,8 @@ Module Encriptacion
 
     Public Function EncriptarUser(ByVal Input As String, Usuario As Propiedades) As String
         Dim First32Bytes() As Byte = ASCIIEncoding.ASCII.GetBytes(Usuario.Usuario)
+        ' The IV takes exactly 8 bytes: a shorter name is padded with zeros, a longer one cut.
+        ReDim Preserve First32Bytes(7)
         Dim TripleDESKey() As Byte = Convert.FromBase64String("USERKEYPLACEHOLDER00000000000000")
         Dim Original() As Byte = UTF8Encoding.UTF8.GetBytes(Input)
         Dim EncryptObj As New TripleDESCryptoServiceProvider With {.Key = TripleDESKey, .IV = First32Bytes}
@@ -16,6 +18,7 @@ Module Encriptacion
     Public Function DesencriptarUser(ByVal Input As String, Usuario As Propiedades) As String
         Try
             Dim First32Bytes() As Byte = ASCIIEncoding.ASCII.GetBytes(Usuario.Usuario)
+            ReDim Preserve First32Bytes(7)
             Dim TripleDESKey() As Byte = Convert.FromBase64String("USERKEYPLACEHOLDER00000000000000")
             Dim EncryptOutput() As Byte = Convert.FromBase64String(Input)
             Dim DecryptObj As New TripleDESCryptoServiceProvider
@@ -60,14 +63,14 @@ Module Encriptacion
 
     'LOCAL BASE64
     Public Function EncTo64(ByVal Input As String) As String
-        Dim Original() As Byte = ASCIIEncoding.ASCII.GetBytes(Input)
+        Dim Original() As Byte = UTF8Encoding.UTF8.GetBytes(Input)
         Return Convert.ToBase64String(Original)
     End Function
 
     Public Function DesTo64(ByVal Input As String) As String
         Try
             Dim OutPut() As Byte = Convert.FromBase64String(Input)
-            Return ASCIIEncoding.ASCII.GetString(OutPut)
+            Return UTF8Encoding.UTF8.GetString(OutPut)
         Catch ex As Exception
             Return Nothing
         End Try

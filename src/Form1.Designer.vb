@@ -67,7 +67,7 @@ Partial Class Form1
         Me.TextBox2.ForeColor = System.Drawing.Color.Black
         Me.TextBox2.Location = New System.Drawing.Point(119, 58)
         Me.TextBox2.MaxLength = 20
-        Me.TextBox2.Multiline = True
+        Me.TextBox2.Multiline = False
         Me.TextBox2.Name = "TextBox2"
         Me.TextBox2.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.TextBox2.Size = New System.Drawing.Size(151, 20)

@@ -202,8 +202,7 @@ Public Class Form1
 
     '------ Ir al Btn Acceder -------
     Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
-        ' TextBox2 is multiline, so without Handled the Enter key would put a line break into the
-        ' password.
+        ' Handled keeps the Enter key from reaching the box; it only moves on to the button.
         If Asc(e.KeyChar) = 13 Then
             e.Handled = True
             Button1.Focus()

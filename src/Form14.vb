@@ -217,8 +217,9 @@ Public Class Form14
         Button1.Enabled = True
         Button2.Enabled = True
 
-        ' Only the shown selection changes. ProdServ.CodInst keeps its value.
+        ' The instance filter goes back to "TODAS" with the shown selection.
         ComboBox2.Text = "TODAS"
+        ProdServ.CodInst = ""
         ' "0,00" is the exact text Button2 compares against to detect input.
         TextBox1.Text = "0,00"
         TextBox2.Text = "0,00"
@@ -412,17 +413,20 @@ Public Class Form14
         ServProd.ClearSelection()
     End Sub
 
+    Private FuentePrecios As Font
     ''' <summary>
-    ''' Cost and price columns are drawn bold at 8 pt, smaller than the grid's 9 pt.
+    ''' Cost and price columns are drawn bold at 8 pt, smaller than the grid's 9 pt, in one font
+    ''' made on the first call.
     ''' </summary>
     Private Sub ServProd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ServProd.CellFormatting
         Dim FontSizDouw As Integer = 8
         Dim CampoN As String = ServProd.Columns(e.ColumnIndex).Name.ToString
+        If FuentePrecios Is Nothing Then FuentePrecios = New Font(e.CellStyle.Font.Name, FontSizDouw, FontStyle.Bold)
         If CampoN = "CostAct" Or CampoN = "CostPro" Or CampoN = "CostAnt" Or CampoN = "Precio1" Or CampoN = "Precio2" Or CampoN = "Precio3" Then
-            e.CellStyle.Font = New Font(e.CellStyle.Font.Name, FontSizDouw, FontStyle.Bold)
+            e.CellStyle.Font = FuentePrecios
         End If
         If CampoN = "PrecioU1" Or CampoN = "PrecioU2" Or CampoN = "PrecioU3" Then
-            e.CellStyle.Font = New Font(e.CellStyle.Font.Name, FontSizDouw, FontStyle.Bold)
+            e.CellStyle.Font = FuentePrecios
         End If
 
     End Sub
@@ -616,7 +620,8 @@ Public Class Form14
             Dim tbl As DataTable = ServProd.DataSource
             ' DataTable.GetChanges returns Nothing when no row is Modified. The grid is then
             ' unbound, and ActStyleDataG fails on the missing columns, which ends in the Catch
-            ' with the "no modifico" message. The current row's pending edit is committed first.
+            ' with the "no modifico" message and a reload of the listing. The current row's pending
+            ' edit is committed first.
             ServProd.BindingContext(tbl).EndCurrentEdit()
             Dim tblMod As DataTable = tbl.GetChanges(DataRowState.Modified)
             ServProd.DataSource = tblMod
@@ -628,6 +633,7 @@ Public Class Form14
             MsgBox("No modifico ningun precio", MsgBoxStyle.Exclamation)
             Button3.Visible = False
             Button1.Visible = True
+            FiltrarProdServ()
         End Try
     End Sub
 
@@ -747,8 +753,13 @@ Public Class Form14
                 CentrarPanel(Panel1, Me)
             Else
                 CorreoE = EnviarCorreoPrecioMProd()
-                Prender()
-                Limpiar()
+                ' A failed mail leaves its message on Panel1, and BtnAcep1 then resets the screen.
+                If Split(CorreoE, " ")(0) = "Error" Then
+                    CentrarPanel(Panel1, Me)
+                Else
+                    Prender()
+                    Limpiar()
+                End If
             End If
             ' Saving resets the undo position to the first entry MostrarNroDControlZ returns. The
             ' audit entry is written whether the change succeeded or not.
@@ -770,8 +781,13 @@ Public Class Form14
                 CentrarPanel(Panel1, Me)
             Else
                 CorreoE = EnviarCorreoPrecioMProd()
-                Prender()
-                Limpiar()
+                ' A failed mail leaves its message on Panel1, and BtnAcep1 then resets the screen.
+                If Split(CorreoE, " ")(0) = "Error" Then
+                    CentrarPanel(Panel1, Me)
+                Else
+                    Prender()
+                    Limpiar()
+                End If
             End If
             NroCtrolZ = 0
             ' Same flow as Button3_Click. Only the audit text differs.
@@ -968,8 +984,10 @@ Public Class Form14
     End Sub
 
     Private Sub ServProd_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles ServProd.EditingControlShowing
-        ' The cast assumes every editable column uses a text box editing control.
+        ' The cast assumes every editable column uses a text box editing control. The grid reuses
+        ' that box, so the handler is taken off before it is added again.
         Dim Onuestro As TextBox = CType(e.Control, TextBox)
+        RemoveHandler Onuestro.KeyPress, AddressOf Validar_Keypress
         AddHandler Onuestro.KeyPress, AddressOf Validar_Keypress
     End Sub
     Private Sub Validar_Keypress(sender As Object, e As KeyPressEventArgs)
@@ -978,7 +996,7 @@ Public Class Form14
         If e.KeyChar = "." Or e.KeyChar = "," Then
             e.KeyChar = ","
         End If
-        If Char.IsNumber(letra) Or letra = ControlChars.Back Or letra = "." And Not Cajon.Text.Contains(".") Then
+        If Char.IsNumber(letra) Or letra = ControlChars.Back Or letra = "." And Not Cajon.Text.Contains(",") Then
             e.Handled = False
         Else
             If Char.IsNumber(letra) Or letra = ControlChars.Back Or letra = "," And Not Cajon.Text.Contains(",") Then
@@ -1271,10 +1289,11 @@ Public Class Form14
                                         ' A blank cell is written as 0.
                                         CostoImp = If(Trim(fil(Port).ToString) = "", 0, fil(Port))
 
+                                        ' A value that is not a number leaves the grid cell as it was.
                                         If IsNumeric(CostoImp) Then
                                             TasaD = CostoImp
+                                            fila.Cells(IdTaxG).Value = TasaD
                                         End If
-                                        fila.Cells(IdTaxG).Value = TasaD
                                     End If
                                 Next
                             End If
@@ -1390,6 +1409,7 @@ Public Class Form14
 
                     ' The menu is attached on mouse down so it is in place when the same right
                     ' click opens it.
+                    ServProd.ContextMenuStrip?.Dispose()
                     ServProd.ContextMenuStrip = context
 
                     AddHandler RTodos.Click, AddressOf RTodos_Click
@@ -1398,6 +1418,7 @@ Public Class Form14
                 End If
             Else
                 ' Other columns drop the menu so it does not appear outside price cells.
+                ServProd.ContextMenuStrip?.Dispose()
                 ServProd.ContextMenuStrip = Nothing
             End If
         End If
@@ -1407,8 +1428,10 @@ Public Class Form14
         Dim FilaEnt As Integer = ServProd.CurrentCell.RowIndex
         Dim ColumEnt As Integer = ServProd.CurrentCell.ColumnIndex
         ' Each target row runs its own MontoConSinImp. With "con impuesto", 116 copied to a 16%
-        ' row gives 100,00, while an exempt row gets 116.
+        ' row gives 100,00, while an exempt row gets 116. The clicked cell holds its amount without
+        ' tax, so with "con impuesto" its own row's tax is put back first.
         Dim Monto As Decimal = ServProd(ColumEnt, FilaEnt).FormattedValue
+        If Not RadioButton1.Checked And ServProd.Rows(FilaEnt).Cells("EsExento").FormattedValue <> 1 Then Monto = Monto * (1 + ServProd.Rows(FilaEnt).Cells("MtoTax").FormattedValue / 100)
         For x As Integer = 0 To ServProd.RowCount - 1
             Dim MtoTax As Decimal = ServProd.Rows(x).Cells("MtoTax").FormattedValue
             Dim EsExe As Integer = ServProd.Rows(x).Cells("EsExento").FormattedValue
@@ -1422,6 +1445,7 @@ Public Class Form14
         Dim FilaEnt As Integer = ServProd.CurrentCell.RowIndex
         Dim ColumEnt As Integer = ServProd.CurrentCell.ColumnIndex
         Dim Monto As Decimal = ServProd(ColumEnt, FilaEnt).FormattedValue
+        If Not RadioButton1.Checked And ServProd.Rows(FilaEnt).Cells("EsExento").FormattedValue <> 1 Then Monto = Monto * (1 + ServProd.Rows(FilaEnt).Cells("MtoTax").FormattedValue / 100)
         For x As Integer = 0 To ServProd.RowCount - 1
             ' Fills the rows from the clicked one to the last, inclusive.
             If FilaEnt <= x Then
@@ -1438,6 +1462,7 @@ Public Class Form14
         Dim FilaEnt As Integer = ServProd.CurrentCell.RowIndex
         Dim ColumEnt As Integer = ServProd.CurrentCell.ColumnIndex
         Dim Monto As Decimal = ServProd(ColumEnt, FilaEnt).FormattedValue
+        If Not RadioButton1.Checked And ServProd.Rows(FilaEnt).Cells("EsExento").FormattedValue <> 1 Then Monto = Monto * (1 + ServProd.Rows(FilaEnt).Cells("MtoTax").FormattedValue / 100)
         For x As Integer = 0 To ServProd.RowCount - 1
             ' Fills the rows from the first to the clicked one, inclusive.
             If FilaEnt >= x Then

@@ -695,8 +695,13 @@ Public Class Form17
                 CentrarPanel(Panel1, Me)
             Else
                 EnviarEmail = EnviarCorreoPrecioFactorProd()
-                Prender()
-                Limpiar()
+                ' A failed mail leaves its message on Panel1, and BtnAcep1 then resets the screen.
+                If Split(EnviarEmail, " ")(0) = "Error" Then
+                    CentrarPanel(Panel1, Me)
+                Else
+                    Prender()
+                    Limpiar()
+                End If
             End If
 
             ' This resets the undo/redo position to the start of the list MostrarNroDControlZ
@@ -937,12 +942,15 @@ Public Class Form17
         Next
     End Sub
     Private Sub ServProd_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles ServProd.EditingControlShowing
-        ' Every editable column edits through a TextBox, which the DirectCast requires.
+        ' Every editable column edits through a TextBox, which the DirectCast requires. The grid
+        ' reuses that box, so the handler is taken off before it is added again.
+        RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf Validar_Keypress
         AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf Validar_Keypress
     End Sub
     ''' <summary>
     ''' Only digits, Backspace and one decimal separator are let through, and a typed dot becomes a
-    ''' comma for the es-ES culture. The checks use Letra, which holds the key as typed.
+    ''' comma for the es-ES culture, so a dot is refused once the text has a comma. The checks use
+    ''' Letra, which holds the key as typed.
     ''' </summary>
     Private Sub Validar_Keypress(sender As Object, e As KeyPressEventArgs)
         Dim Letra As Char = e.KeyChar
@@ -950,7 +958,7 @@ Public Class Form17
         If (e.KeyChar = ".") Or (e.KeyChar = ",") Then
             e.KeyChar = ","
         End If
-        If Char.IsNumber(Letra) Or (Letra = ChrW(Keys.Back)) Or (Letra = ".") And Not Cajtexto.Text.Contains(".") Then
+        If Char.IsNumber(Letra) Or (Letra = ChrW(Keys.Back)) Or (Letra = ".") And Not Cajtexto.Text.Contains(",") Then
             e.Handled = False
         ElseIf Char.IsNumber(Letra) Or (Letra = ChrW(Keys.Back)) Or (Letra = ",") And Not Cajtexto.Text.Contains(",") Then
             e.Handled = False
@@ -1079,7 +1087,8 @@ Public Class Form17
     ''' The close icon cancels pending changes by reloading the list and returning to Actualizar.
     ''' </summary>
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
-        ComboBox1.Text = "TODAS"
+        ComboBox2.Text = "TODAS"
+        ProdServ.CodInst = ""
         Limpiar()
         FiltrarProdServ()
         Button6.Visible = True
@@ -1296,10 +1305,11 @@ Public Class Form17
                                     If BuscCod = BuscCod2 Then
                                         ' A blank sheet cell writes 0.
                                         Dim Monto As String = If(Trim(row1(NomCampExcel).ToString()) = "", 0, row1(NomCampExcel))
+                                        ' A value that is not a number leaves the grid cell as it was.
                                         If IsNumeric(Monto) Then
                                             MontoExcel = CDec(Monto)
+                                            row2.Cells(NomCampDGV).Value = MontoExcel
                                         End If
-                                        row2.Cells(NomCampDGV).Value = MontoExcel
                                     End If
                                 Next
                             End If
@@ -1376,12 +1386,14 @@ Public Class Form17
 
                     ' The grid shows its own ContextMenuStrip on right click. Setting it to
                     ' Nothing for other columns stops the menu appearing there.
+                    ServProd.ContextMenuStrip?.Dispose()
                     ServProd.ContextMenuStrip = cms
                     AddHandler itemtsmi1.Click, AddressOf RTodos_Click
                     AddHandler itemtsmi2.Click, AddressOf RAbajo_Click
                     AddHandler itemtsmi3.Click, AddressOf RArrib_Click
                 End If
             Else
+                ServProd.ContextMenuStrip?.Dispose()
                 ServProd.ContextMenuStrip = Nothing
             End If
         End If

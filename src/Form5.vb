@@ -37,9 +37,12 @@ Public Class Form5
         Dim DS As New DataSet
 
         conx1.Open()
-        ADP1.Fill(DS, "Descrip")
-        ADP4.Fill(DS, "CodUsua")
-        conx1.Close()
+        Try
+            ADP1.Fill(DS, "Descrip")
+            ADP4.Fill(DS, "CodUsua")
+        Finally
+            conx1.Close()
+        End Try
 
         Dim TB As DataTable = DS.Tables("CodUsua")
         Dim Tabla As DataTable = DS.Tables("Descrip")
@@ -148,11 +151,11 @@ Public Class Form5
     End Sub
     Private Sub TreeView2_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView2.NodeMouseClick
         If Not IsNothing(TreeView2.SelectedNode) Then
-            ' This level is read from the selection as it stood before the clicked node is
-            ' selected.
-            Dim Nivel As Integer = TreeView2.SelectedNode.Level
+            ' The menu follows the level of the clicked node.
+            Dim Nivel As Integer = e.Node.Level
             TreeView2.SelectedNode = e.Node
             If e.Button.ToString() = "Right" Then
+                TreeView2.ContextMenuStrip?.Dispose()
                 If Nivel = 1 Or Nivel = 2 Then
                     Dim CtxtMnu As New ContextMenuStrip
                     Dim msgPermite As New ToolStripMenuItem
@@ -163,7 +166,8 @@ Public Class Form5
                     CtxtMnu.Items.Add(msgNOPermite)
                     msgPermite.Image = ImageList1.Images(6)
                     msgNOPermite.Image = ImageList1.Images(5)
-                    ' A new menu and new handlers are built on every right click.
+                    ' A new menu and new handlers are built on every right click; the old menu
+                    ' was disposed above.
                     AddHandler msgPermite.Click, AddressOf Permite_Click
                     AddHandler msgNOPermite.Click, AddressOf NoPermite_Click
                     TreeView2.ContextMenuStrip = CtxtMnu

@@ -382,7 +382,7 @@ IF NOT EXISTS(SELECT TOP 1 NumeroD FROM TelrevexControlZ WITH (NOLOCK) WHERE Cod
                     Dim Porcentaje As Integer = 100 / rows * (iRow + 1)
                     Label1.Text = .Cells("Descrip").Value & " MODIFICADO"
                     Label2.Text = Porcentaje & "%  Completado"
-                    label3.Text = iRow & " Items con nuevo precio"
+                    label3.Text = iRow + 1 & " Items con nuevo precio"
                     label3.Refresh()
                     If iRow = rows Then
                         Exit For
@@ -451,6 +451,8 @@ IF NOT EXISTS(SELECT TOP 1 NumeroD FROM TelrevexControlZ WITH (NOLOCK) WHERE Cod
                 Dim CodItem As String = LiteralTexto(Convert.ToString(.Cells("CodItem").FormattedValue))
                 Dim CodModTxt As String = LiteralTexto(Convert.ToString(CodMod))
                 Dim CostPro As String = LiteralNumero(.Cells("CostPro").Value)
+                Dim CostAct As String = LiteralNumero(.Cells("CostAct").Value)
+                Dim CostActO As String = LiteralNumero(.Cells("CostActO").Value)
                 Dim Precio1 As String = LiteralNumero(.Cells("Precio1").Value)
                 Dim Precio2 As String = LiteralNumero(.Cells("Precio2").Value)
                 Dim Precio3 As String = LiteralNumero(.Cells("Precio3").Value)
@@ -475,13 +477,14 @@ IF NOT EXISTS(SELECT TOP 1 NumeroD FROM TelrevexControlZ WITH (NOLOCK) WHERE Cod
             SET @NUMERRORS=@NUMERRORS+@@ERROR;
             UPDATE SAPROD WITH (ROWLOCK) SET CostPro=" & CostPro & ",Precio1=" & Precio1 & ",Precio2=" & Precio2 & ",Precio3=" & Precio3 & ",PrecioU=" & PrecioU1 & ",PrecioU2=" & PrecioU2 & ",PrecioU3=" & PrecioU3 & ",FechaAct= Getdate() WHERE CodProd=" & CodItem & "
             SET @NUMERRORS=@NUMERRORS+@@ERROR;"
-                ' Services variant: SASERV gets only Costo and Precio1 to Precio3, while the
-                ' unit-price values are still written to the log.
+                ' Services variant: SASERV gets only Costo, from the CostAct column as in
+                ' CambiarPreciosProdServ, and Precio1 to Precio3, while the unit-price values are
+                ' still written to the log with the old and new cost.
                 InsertControlZServ = "------------------------------------------------------------------------------------------------------------------------------------
-            INSERT TelrevexControlZ (CodMod,CodProd,NumeroD,Precio1,Precio2,Precio3,Precio1N,Precio2N,Precio3N,PrecioU1,PrecioU2,PrecioU3,PrecioU1N,PrecioU2N,PrecioU3N,EsServ,FechaE)
-                          VALUES(" & CodModTxt & "," & CodItem & ",@NumeroD," & Precio1N & "," & Precio2N & "," & Precio3N & "," & Precio1 & "," & Precio2 & "," & Precio3 & "," & PrecioU1N & "," & PrecioU2N & "," & PrecioU3N & "," & PrecioU1 & "," & PrecioU2 & "," & PrecioU3 & ",1,FORMAT(GETDATE(),'yyyyMMdd'))
+            INSERT TelrevexControlZ (CodMod,CodProd,NumeroD,CostAct,CostActN,Precio1,Precio2,Precio3,Precio1N,Precio2N,Precio3N,PrecioU1,PrecioU2,PrecioU3,PrecioU1N,PrecioU2N,PrecioU3N,EsServ,FechaE)
+                          VALUES(" & CodModTxt & "," & CodItem & ",@NumeroD," & CostActO & "," & CostAct & "," & Precio1N & "," & Precio2N & "," & Precio3N & "," & Precio1 & "," & Precio2 & "," & Precio3 & "," & PrecioU1N & "," & PrecioU2N & "," & PrecioU3N & "," & PrecioU1 & "," & PrecioU2 & "," & PrecioU3 & ",1,FORMAT(GETDATE(),'yyyyMMdd'))
             SET @NUMERRORS=@NUMERRORS+@@ERROR;
-            UPDATE SASERV WITH (ROWLOCK) SET Costo=" & CostPro & ",Precio1=" & Precio1 & ",Precio2=" & Precio2 & ",Precio3=" & Precio3 & ",FechaAct= Getdate() WHERE CodServ=" & CodItem & "
+            UPDATE SASERV WITH (ROWLOCK) SET Costo=" & CostAct & ",Precio1=" & Precio1 & ",Precio2=" & Precio2 & ",Precio3=" & Precio3 & ",FechaAct= Getdate() WHERE CodServ=" & CodItem & "
             SET @NUMERRORS=@NUMERRORS+@@ERROR;"
                 QyInsertControlZ &= vbCrLf & InsertControlZ
                 QyInsertControlZServ &= vbCrLf & InsertControlZServ
@@ -491,7 +494,7 @@ IF NOT EXISTS(SELECT TOP 1 NumeroD FROM TelrevexControlZ WITH (NOLOCK) WHERE Cod
                 Dim Porcentaje As Integer = 100 / rows * (iRow + 1)
                 Label1.Text = .Cells("Descrip").Value & " MODIFICADO"
                 Label2.Text = Porcentaje & "%  Completado"
-                label3.Text = iRow & " Items con nuevo precio"
+                label3.Text = iRow + 1 & " Items con nuevo precio"
                 If iRow = rows Then
                     Exit For
                 End If

@@ -205,6 +205,10 @@ Module Permisologia
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al MostraPermisosLog", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Resp
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
     Public Function MostrarTelrevexPerLog() As DataTable
@@ -473,12 +477,11 @@ WHEN NOT MATCHED BY SOURCE THEN
     Public Function MostraPermisosMod(ByRef Descrip As String) As String
         Conexion()
         Dim respuesta As String = "0"
-        ' The join uses only the character at position 77 of SData1. The CodNivel column that is
-        ' returned also puts the character at position 193 of SData2 in front of it, but only Resp
-        ' is read.
+        ' The level code is the character at position 193 of SData2 followed by the one at
+        ' position 77 of SData1, as in the join. Only Resp is read.
         Dim Cons As String = "Select A.CodUsua,CONVERT(INT,CONCAT(SUBSTRING(A.SData2,193,1),SUBSTRING(A.SData1,77,1))) CodNivel,B.CodMod,C.Descrip,B.Resp
                   From SSUSRS A
-                  INNER JOIN TELREVEXPerMod B ON B.CodNivel=SUBSTRING(A.SData1,77,1)
+                  INNER JOIN TELREVEXPerMod B ON B.CodNivel=CONVERT(INT,CONCAT(SUBSTRING(A.SData2,193,1),SUBSTRING(A.SData1,77,1)))
                   INNER JOIN TELREVEXMod C ON C.CodMod=B.CodMod
                   WHERE A.CodUsua=@CodUsua AND C.Descrip=@Descrip"
         Dim cmd As New SqlCommand(Cons, cnn)
@@ -494,6 +497,10 @@ WHEN NOT MATCHED BY SOURCE THEN
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al MostraPermisosMod", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
+        Finally
+            If cnn.State = ConnectionState.Open Then
+                cnn.Close()
+            End If
         End Try
     End Function
 

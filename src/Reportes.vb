@@ -147,14 +147,16 @@ WITH ENCRYPTION
 		              B.Name As FieldAlias,
 	                  Case B.XType 
 			                When 56  Then 'dtLongInt'
-				            When 58  Then 'dtInteger'
+				            When 58  Then 'dtDateTime'
 				            When 106 Then 'dtDouble'
+				            When 62  Then 'dtDouble'
 				            When 167 Then 'dtString'
 				            When 61  Then 'dtDateTime'
 				            When 35  Then 'dtMemo'
 				            When 52  Then 'dtInteger'
 				            When 34  Then 'dtGraphic'
 				            When 165 Then 'dtBlob'
+				            Else 'dtString'
 				            End As DataType, 
 			          'T' Selectable, 
 			          'T' Searchable, 

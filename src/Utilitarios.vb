@@ -80,7 +80,8 @@ Module Utilitarios
         Else
             e.Handled = True
         End If
-        If Cant_Decimal > 4 Then
+        ' Past four decimals only control keys such as Backspace still go through.
+        If Cant_Decimal > 4 And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
@@ -114,10 +115,11 @@ Module Utilitarios
         Else
             e.Handled = True
         End If
-        If Cant_Decimal > 4 Then
+        ' Past four decimals only control keys such as Backspace still go through.
+        If Cant_Decimal > 4 And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
-        If CountStr > 1 Then
+        If CountStr > 1 And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
     End Sub
@@ -152,7 +154,7 @@ Module Utilitarios
             If Not ImagenD Is Nothing Then
                 cachimage = New IO.MemoryStream
                 ImagenD.Save(cachimage, ImagenD.RawFormat)
-                Return cachimage.GetBuffer
+                Return cachimage.ToArray
             End If
             Return Nothing
         Catch ex As Exception
@@ -168,7 +170,7 @@ Module Utilitarios
         If DataGrid.CurrentRow IsNot Nothing Then 'Si tiene un registro seleccionado
             Dim rowInd As Integer = 0
             For Each dataRow As DataGridViewRow In DataGrid.Rows
-                If dataRow.Cells(0).Value.ToString = Valor1 Then
+                If Convert.ToString(dataRow.Cells(0).Value) = Valor1 Then
                     rowInd = dataRow.Index
                     dataRow.Selected = True
                 End If
@@ -475,9 +477,9 @@ Module Utilitarios
                         If Columna_Nom <> "" Then
                             Ind_ExcelCol += 1
                             If Columna_Nom = "CodItem" Or Columna_Nom = "Descrip" Then
-                                Libro.Cells(Ind_ExcelCol, I_Row + 2).NumberFormaT = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
+                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormaT = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
                             Else
-                                Libro.Cells(Ind_ExcelCol, I_Row + 2).NumberFormaT = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
+                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormaT = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
                             End If
                             Libro.Cells(I_Row + 2, Ind_ExcelCol) = DGV(Columna_Nom, I_Row).Value
                         End If
@@ -519,6 +521,7 @@ Module Utilitarios
             ' Errors are reported only through MsgError. The caller must check it, because nothing
             ' is raised.
             MsgError = "Error al exportar excel ! ! !" & vbCrLf & ex.Message
+            If ExcelApp IsNot Nothing Then ExcelApp.Quit()
         End Try
 
     End Sub
@@ -545,6 +548,8 @@ Module Utilitarios
             Texto3.Text = "Cargando Información espere por favor . . ."
             CentrarPanel(Panel1, Form)
 
+            ' Excel processes already running are the user's, and the cleanup below leaves them.
+            Dim ExcelPrevios As New List(Of Integer)(Process.GetProcessesByName("EXCEL").Select(Function(p) p.Id))
             objApp = CreateObject("Excel.Application")
             ObjP = objApp.Workbooks.Open(Ruta)
             Col_Nom = ObjP.Sheets(1).Name
@@ -604,29 +609,30 @@ Module Utilitarios
                 'LABEL % DE AVANCE
                 Texto1.Refresh()
                 Texto2.Refresh()
-                Cont_Porcent = ((100 / Contador) * FilIni)
+                Cont_Porcent = ((100 / Contador) * (FilIni - 1))
                 Texto1.Text = Fila_Nom & "  * * * CARGANDO * * *"
                 Texto2.Text = Cont_Porcent & "%  Completado"
             End While
             obJH = Nothing
             ObjP = Nothing
-            objApp.quit
             objApp.Workbooks.Close()
+            objApp.quit
             objApp = Nothing
 
             Dim Exc As String = "EXCEL"
-            ' Ends every process named EXCEL except this one, not only the instance opened above.
-            CerrarEjecAct(Exc)
+            ' Ends the processes named EXCEL that were not running before this import.
+            CerrarEjecAct(Exc, ExcelPrevios)
 
             MsgError = ""
             Return Dt_Carga
         Catch ex As Exception
             MsgError = "Error al cargar excel!" & vbCrLf & ex.Message
+            If objApp IsNot Nothing Then objApp.Quit()
             Return Nothing
         End Try
     End Function
 #End Region
-    Sub CerrarEjecAct(ByRef NombProces As String)
+    Sub CerrarEjecAct(ByRef NombProces As String, Optional Excluir As List(Of Integer) = Nothing)
         Try
             ' The name is given without ".exe", as GetProcessesByName expects.
             Dim procesos As Process() = Process.GetProcessesByName(NombProces)  'EJEMP: (mysqld)
@@ -635,8 +641,8 @@ Module Utilitarios
                 ' eliminando todos los procesos con ese nombre Basandonos en el ID
                 For Each obj As Process In procesos
                     ' The current process is excluded by Id, so calling this with this program's
-                    ' own name never ends it.
-                    If proceso.Id <> obj.Id Then obj.Kill()
+                    ' own name never ends it; so are the Ids in Excluir.
+                    If proceso.Id <> obj.Id AndAlso (Excluir Is Nothing OrElse Not Excluir.Contains(obj.Id)) Then obj.Kill()
                 Next
             End If
         Catch ex As Exception

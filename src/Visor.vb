@@ -153,12 +153,26 @@ Module Visor
                                      SELECT Estacion,Exist,Marca,Linea,Ubic,Imag,PGrab,Impuest,PConImp,UndVenta,VerProdEmpaq,
 				                            ExistU,CantEmpaq,PGrabU,ImpuestU,PConImpU,UndVentaU,Precio,PrecioU,DescripEtiq,DescripEtiqU 
 									 FROM TABLATEMP_VISOR;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='TipoIMG' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.TipoIMG=B.TipoIMG FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='BusqExta' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.BusqExta=B.BusqExta FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='TotalConImp' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.TotalConImp=B.TotalConImp FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='TiempoCon' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.TiempoCon=B.TiempoCon FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='CodTarj' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.CodTarj=B.CodTarj FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='CodTarjU' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.CodTarjU=B.CodTarjU FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='CodUbic' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.CodUbic=B.CodUbic FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='RutaIMG' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.RutaIMG=B.RutaIMG FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvActiv' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvActiv=B.ReconvActiv FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvSigno' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvSigno=B.ReconvSigno FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvMonto' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvMonto=B.ReconvMonto FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvExpM1' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvExpM1=B.ReconvExpM1 FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvExpM2' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvExpM2=B.ReconvExpM2 FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
+                 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME='ReconvFecha' AND TABLE_NAME ='TABLATEMP_VISOR') UPDATE A SET A.ReconvFecha=B.ReconvFecha FROM TelrevexVisorProd A INNER JOIN TABLATEMP_VISOR B ON B.Estacion=A.Estacion;
                  DROP TABLE TABLATEMP_VISOR;
 			END
 	END;"
-        ' Only the 21 columns named in the INSERT are carried over. Every other column in the
-        ' rebuilt table takes its default or NULL. The old table must have all 21 columns, or the
-        ' copy fails and the error is shown. The CREATE TABLE here must match the one in
+        ' The 21 columns named in the INSERT are carried over, then each newer column the old
+        ' table already has. Every other column in the rebuilt table takes its default or NULL.
+        ' The old table must have all 21 columns, or the copy fails and the error is shown. The CREATE TABLE here must match the one in
         ' CrearTablaConfVistaProd.
         Dim cmd As New SqlClient.SqlCommand(Consulta, cnn)
         Try
@@ -227,9 +241,9 @@ Module Visor
     'PROCEDIMIENOS MODIFICAR/ACTUALIZAR/CAMBIAR EN LA TABLA DE CONFIGURACION VISOR DEL PROD Y SERV PARA SER UTILIZADO EN LOS MODULOS DE VISOR
     Public Sub ModificarConfVistaProd(ByRef Estacion_F As String)
         Call Conexion()
-        ' The row is looked up by Estacion_F, but a missing row is inserted under the current
-        ' Estacion, so the two keys differ whenever another station's settings are saved. Integer
-        ' settings are written into the statement text, and text settings go as parameters.
+        ' The row is looked up by Estacion_F, and a missing row is inserted under the same key.
+        ' Integer settings are written into the statement text, and text settings go as
+        ' parameters.
         Dim Consulta As String = " MERGE TelrevexVisorProd A
                    USING (SELECT @EstacionF AS Estacion) AS B ON B.Estacion = A.Estacion
                    WHEN MATCHED THEN
@@ -295,7 +309,7 @@ Module Visor
                    @RutaIMG);"
         Dim cmd As New SqlClient.SqlCommand(Consulta, cnn)
         cmd.Parameters.AddWithValue("@EstacionF", If(Estacion_F, ""))
-        cmd.Parameters.AddWithValue("@Estacion", If(Estacion, ""))
+        cmd.Parameters.AddWithValue("@Estacion", If(Estacion_F, ""))
         ' Text columns have fixed sizes: 4 for Precio and PrecioU, 10 for CodTarj, CodTarjU and
         ' CodUbic, 40 for the labels and 200 for RutaIMG. Longer text makes SQL Server reject the
         ' statement.
@@ -322,8 +336,8 @@ Module Visor
     End Sub
     Public Sub ModificarReconvVisor(ByRef Estacion_F As String)
         Call Conexion()
-        ' Only the redenomination fields are saved. A missing row is inserted under the current
-        ' Estacion, not Estacion_F, with all other columns at their defaults.
+        ' Only the redenomination fields are saved. A missing row is inserted under Estacion_F,
+        ' with all other columns at their defaults.
         Dim Consulta As String = " MERGE TelrevexVisorProd A
 USING (SELECT @EstacionF AS Estacion) AS B ON B.Estacion = A.Estacion
     WHEN MATCHED THEN
@@ -345,7 +359,7 @@ USING (SELECT @EstacionF AS Estacion) AS B ON B.Estacion = A.Estacion
                 @ReconvFecha);"
         Dim cmd As New SqlClient.SqlCommand(Consulta, cnn)
         cmd.Parameters.AddWithValue("@EstacionF", If(Estacion_F, ""))
-        cmd.Parameters.AddWithValue("@Estacion", If(Estacion, ""))
+        cmd.Parameters.AddWithValue("@Estacion", If(Estacion_F, ""))
         ' ReconvMonto is DECIMAL(28,4) and ReconvFecha is DATETIME, so SQL Server converts these
         ' texts. For example, '1000.5' is stored as 1000.5000. Text that does not convert makes
         ' the save fail. ReconvExpM1 and ReconvExpM2 hold at most 4 characters.

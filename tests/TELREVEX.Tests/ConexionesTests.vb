@@ -144,6 +144,26 @@ Public Class ConexionesTests
         Assert.Equal(0, Filas(Cadena(bdA)))
         Assert.Equal(1, Filas(Cadena(bdB)))
         Assert.Equal(antes - 1, Filas())
+
+        ' All the rest selected and deleted: the last one goes too.
+        Dialogos.Acciones("Form3") =
+            Sub(v As Form)
+                DirectCast(v, Form3).Conexiones.SelectAll()
+                Clic(DirectCast(v, Form3).Button1)
+                Clic(DirectCast(v, Form3).Button2)
+            End Sub
+        Formularios.Form2 = Nothing
+        Formularios.Form3 = Nothing
+        Clic(NuevoForm1().BtnNuevaConex)
+        Assert.Equal(0, Filas())
+    End Sub
+
+    ''' <summary>Encriptacion: the per-user cipher takes a user code of any length, and base64 keeps accents.</summary>
+    <Fact>
+    Public Sub Encriptacion_UsuarioCortoYTextoConAcentos_VuelvenIguales()
+        Dim u As New Propiedades With {.Usuario = "001"}
+        Assert.Equal("Contraseña", DesencriptarUser(EncriptarUser("Contraseña", u), u))
+        Assert.Equal("Peña", DesTo64(EncTo64("Peña")))
     End Sub
 
     <Fact>

@@ -33,11 +33,13 @@ Public Class EmailTests
         Clic(f.Button1)
         Assert.True(Visto("Configuración de correo guardada"))
         Email_Installer.MostrarConfEmailSaint()
+        Assert.Equal(ConnectionState.Closed, Conex.cnn.State)
         Dim s = Email_Installer.EmailSaint
         Assert.Equal({"mail.comercialdemo.com", "587", "avisos@comercialdemo.com", "Secreta#2026", "Avisos Demo"}, {s.Host, s.Puerto, s.Email, s.Password, s.Titulo})
         Dim r = Email_Installer.MostrarEmail().Rows.Cast(Of DataRow).Single()
         Assert.Equal({"gerencia@comercialdemo.com", "compras@comercialdemo.com", "", "auditor@comercialdemo.com", ""},
                      {r("Email"), r("CC1"), r("CC2"), r("CO1"), r("CO2")}.Select(Function(v) v.ToString).ToArray())
+        Assert.Equal(ConnectionState.Closed, Conex.cnn.State)
         f.TextBox6.Text = "ventas@comercialdemo.com"
         Clic(f.Button1)
         Assert.Equal("ventas@comercialdemo.com", Email_Installer.MostrarEmail().Rows.Cast(Of DataRow).Single()("Email").ToString)

@@ -91,11 +91,11 @@ Friend Module Entorno
         Return ""
     End Function
 
-    ''' <summary>In Form5, picks the level group in the left tree, right-clicks the module and chooses "No Permite Acceso".</summary>
+    ''' <summary>In Form5, picks the level group in the left tree, clicks the modules' root, right-clicks the module and chooses "No Permite Acceso".</summary>
     Public Sub Negar(f As Form5, nivel As String, modulo As String)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.StartsWith(nivel & " "))
         Dim nodo = f.TreeView2.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = modulo)
-        f.TreeView2.SelectedNode = nodo
+        f.TreeView2.SelectedNode = f.TreeView2.Nodes(0)
         Evento(f.TreeView2, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(nodo, MouseButtons.Right, 1, 0, 0))
         f.TreeView2.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "No Permite Acceso").PerformClick()
         Application.DoEvents()

@@ -143,10 +143,14 @@ Public Class FactorTests
                 Dim col = hoja.Row(1).CellsUsed().First(Function(c) c.GetString() = "Factor 1").Address.ColumnNumber
                 Dim n = Enumerable.Range(2, 4).First(Function(i) hoja.Cell(i, 1).GetString() = "0002")
                 hoja.Cell(n, col).Value = 4.5
+                hoja.Cell(n, hoja.Row(1).CellsUsed().First(Function(c) c.GetString() = "Factor 2").Address.ColumnNumber).Value = "abc"
                 libro.Save()
             End Using
             Clic(f.Button13)
             Assert.Equal({"0001", "0002", "0003", "0004"}, f.ServProd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("CodItem").Value)).OrderBy(Function(c) c).ToArray())
+            ' "abc" is no amount: Factor 2 keeps its value.
+            Dim fila = f.ServProd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("CodItem").Value) = "0002")
+            Assert.Equal(Dec(bd, "SELECT PrecioI2 FROM SAPROD WHERE CodProd='0002'"), CDec(fila.Cells("PrecioI2").Value))
             Clic(f.Button6)
             Dialogos.Respuestas.Enqueue(DialogResult.Yes)
             Clic(f.Button7)
@@ -154,6 +158,24 @@ Public Class FactorTests
             Assert.Equal(4.5D, Dec(bd, "SELECT PrecioI1 FROM SAPROD WHERE CodProd='0002'"))
             Assert.Equal(193.9655D, Dec(bd, "SELECT Precio1 FROM SAPROD WHERE CodProd='0002'"))
             Assert.Equal(100D, Dec(bd, "SELECT Precio1 FROM SAPROD WHERE CodProd='0001'"))
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>A factor cell that already has its decimal comma takes no dot, which would become a second comma.</summary>
+    <Fact>
+    Public Sub Factor_CeldaConComa_NoAceptaOtroSeparador()
+        NuevaEmpresa()
+        Dim f = Abrir("001", "1")
+        Try
+            Dim g = f.ServProd
+            g.CurrentCell = g.Rows(0).Cells("PrecioI1")
+            g.BeginEdit(True)
+            g.EditingControl.Text = "1,5"
+            Dim punto As New KeyPressEventArgs("."c)
+            Evento(g.EditingControl, "OnKeyPress", punto)
+            Assert.True(punto.Handled)
         Finally
             f.Dispose()
         End Try

@@ -81,6 +81,10 @@ Public Class MasivoTests
         GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ComboBox2, {EventArgs.Empty})
         Assert.Equal({"0001", "0002", "0004"}, Codigos(f))
         Assert.Equal("VIVERES, GRANOS", f.Label17.Text)
+        ' The "Cancelar" icon shows TODAS again, and the listing follows it.
+        Clic(f.PictureBox4)
+        Assert.Equal("TODAS", f.ComboBox2.Text)
+        Assert.Equal({"0001", "0002", "0003", "0004"}, Codigos(f))
     End Sub
 
     <Fact>
@@ -140,29 +144,54 @@ Public Class MasivoTests
             Dim hoja = libro.Worksheet(1)
             Assert.Equal("Codigo", hoja.Cell(1, 1).GetString())
             Assert.Equal("Precio 1", hoja.Cell(1, 6).GetString())
+            Assert.Equal("@", hoja.Cell(2, 1).Style.NumberFormat.Format)
+            Assert.Equal("#,##0.00##", hoja.Cell(2, 6).Style.NumberFormat.Format)
             Dim n = Enumerable.Range(2, 4).First(Function(i) hoja.Cell(i, 1).GetString() = "0002")
             hoja.Cell(n, 6).Value = 155.5
+            hoja.Cell(n, 7).Value = "abc"
             libro.Save()
         End Using
+        ' A program of the user's that is named EXCEL, already running, outlives the import.
+        Dim excel = Path.Combine(Path.GetTempPath(), "EXCEL")
+        File.Copy("/bin/sleep", excel, True)
+        Dim usuario = Process.Start(excel, "60")
         Clic(f.Button13)
+        Assert.False(usuario.WaitForExit(500))
+        usuario.Kill()
         Assert.Equal(ruta, f.OpenFileDialog1.FileName)
         Assert.Equal({"0001", "0002", "0003", "0004"}, Codigos(f))
         Dim fila = f.ServProd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("CodItem").Value) = "0002")
         Assert.Equal(155.5D, CDec(fila.Cells("Precio1").Value))
+        ' "abc" is no amount: Precio 2 keeps its price.
         Assert.Equal(132D, CDec(fila.Cells("Precio2").Value))
     End Sub
 
-    ''' <summary>The first row, current since binding, edited by hand; its amount replicated to the whole column with "con Impuesto" (tax taken out row by row); all saved through Button1/Button3.</summary>
+    ''' <summary>The percentage boxes stop new digits past four decimals, but Backspace still deletes.</summary>
+    <Fact>
+    Public Sub CuatroDecimales_BackspaceSigueBorrando()
+        NuevaEmpresa()
+        Dim f = Abrir()
+        f.TextBox1.Text = "1.2345"
+        Dim digito As New KeyPressEventArgs("6"c)
+        Evento(f.TextBox1, "OnKeyPress", digito)
+        Assert.True(digito.Handled)
+        Dim borrar As New KeyPressEventArgs(ChrW(Keys.Back))
+        Evento(f.TextBox1, "OnKeyPress", borrar)
+        Assert.False(borrar.Handled)
+    End Sub
+
+    ''' <summary>The first row (16 % tax), current since binding, edited by hand "con Impuesto": 116 is kept as 100; that amount replicated to the whole column with its tax put back once and taken out row by row; all saved through Button1/Button3.</summary>
     <Fact>
     Public Sub EdicionManualYReplicar_GuardaLaPrimeraFilaYLasDemas()
         Dim bd = NuevaEmpresa()
         Dim f = Abrir()
         Dim g = f.ServProd
+        f.RadioButton2.Checked = True
         g.CurrentCell = g.Rows(0).Cells("Precio1")
         g.BeginEdit(True)
         g.EditingControl.Text = "116"
         g.EndEdit()
-        f.RadioButton2.Checked = True
+        Assert.Equal(100D, CDec(g.Rows(0).Cells("Precio1").Value))
         Dim derecho As New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)
         GetType(DataGridView).GetMethod("OnCellMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(g.Columns("Precio1").Index, 0, 5, 5, derecho)})
         Dim todos = g.ContextMenuStrip.Items(0)

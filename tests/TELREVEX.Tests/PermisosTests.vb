@@ -27,6 +27,22 @@ Public Class PermisosTests
                      String.Join(",", {menu.Panel1, menu.Panel2, menu.Panel3, menu.Panel4, menu.Panel5, menu.Panel6, menu.Panel7}.Select(Function(p) p.Visible)))
         Assert.Equal(5, menu.Panel2.Top)
         Assert.Equal(55, menu.Panel3.Top)
+        Assert.Equal(ConnectionState.Closed, Conex.cnn.State)
+    End Sub
+
+    ''' <summary>A level code of two digits (12) reads its own rights, not those of level 2.</summary>
+    <Fact>
+    Public Sub Menu_NivelDeDosDigitos_TomaLosDerechosDeSuNivel()
+        Dim bd = NuevaEmpresa(instalar:=False)
+        Ejecutar(bd, "INSERT INTO SSNIVL (CodNivl, Descrip) VALUES (12, 'Auditor')")
+        Ejecutar(bd, "INSERT INTO SSUSRS (CodUsua, Descrip, Password, SData1, SData2) VALUES ('004', 'AUDITOR', '004', '" & New String("0"c, 76) & "2', '" & New String("0"c, 192) & "1')")
+        Instalacion.Programar(New ProgressBar, New Label, New Panel)
+        Ingresar("004")
+        Dim menu = Formularios.Form11
+        Assert.True(menu.Visible)
+        ' Level 12 is neither 1 nor 2, so the install gave it no module.
+        Assert.Equal("False,False,False,False,False,False,False",
+                     String.Join(",", {menu.Panel1, menu.Panel2, menu.Panel3, menu.Panel4, menu.Panel5, menu.Panel6, menu.Panel7}.Select(Function(p) p.Visible)))
     End Sub
 
     <Fact>
@@ -62,5 +78,6 @@ Public Class PermisosTests
         Assert.Equal("002|1", String.Join("|", t.Rows(0).ItemArray))
         ' Form1's quick entry reads it back.
         Assert.Equal("1 002", Permisologia.MostraPerLog())
+        Assert.Equal(ConnectionState.Closed, Conex.cnn.State)
     End Sub
 End Class

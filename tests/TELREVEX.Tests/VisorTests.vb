@@ -23,6 +23,19 @@ Public Class VisorTests
         Formularios.Form12 = Nothing
     End Sub
 
+    ''' <summary>The install rebuilds an older settings table that lacks ReconvActiv; the newer columns it already had keep their values.</summary>
+    <Fact>
+    Public Sub Instalar_TablaViejaDeAjustes_ConservaLoQueYaGuardaba()
+        Dim bd = NuevaEmpresa(instalar:=False)
+        Ejecutar(bd, "CREATE TABLE TelrevexVisorProd (Estacion VARCHAR(20) PRIMARY KEY NOT NULL, " &
+                 String.Join(", ", "Exist Marca Linea Ubic Imag PGrab Impuest PConImp UndVenta VerProdEmpaq ExistU CantEmpaq PGrabU ImpuestU PConImpU UndVentaU".Split(" "c).Select(Function(c) c & " INT DEFAULT 0")) &
+                 ", Precio VARCHAR(4) DEFAULT '1', PrecioU VARCHAR(4) DEFAULT '1', DescripEtiq VARCHAR(40), DescripEtiqU VARCHAR(40), CodUbic VARCHAR(10), BusqExta INT)")
+        Ejecutar(bd, "INSERT INTO TelrevexVisorProd (Estacion, Marca, CodUbic, BusqExta) VALUES ('" & Conex.Estacion & "', 1, 'U01', 0)")
+        Instalacion.Programar(New ProgressBar, New Label, New Panel)
+        Dim r = Consultar(bd, "SELECT Marca, CodUbic, BusqExta, ReconvActiv FROM TelrevexVisorProd WHERE Estacion = '" & Conex.Estacion & "'").Rows(0)
+        Assert.Equal("1|U01|0|0", String.Join("|", r.ItemArray))
+    End Sub
+
     <Fact>
     Public Sub Buscar_ProductoConImpuesto_MuestraTotalConImpuesto()
         Dim f = Abrir()
