@@ -172,8 +172,8 @@ Module Visor
 	END;"
         ' The 21 columns named in the INSERT are carried over, then each newer column the old
         ' table already has. Every other column in the rebuilt table takes its default or NULL.
-        ' The old table must have all 21 columns, or the copy fails and the error is shown. The CREATE TABLE here must match the one in
-        ' CrearTablaConfVistaProd.
+        ' The old table must have all 21 columns, or the copy fails and the error is shown. The
+        ' CREATE TABLE here must match the one in CrearTablaConfVistaProd.
         Dim cmd As New SqlClient.SqlCommand(Consulta, cnn)
         Try
             cmd.ExecuteNonQuery()
