@@ -5,6 +5,14 @@ Public Class UsuariosTests
         Return Formularios.Form1
     End Function
 
+    ''' <summary>The pixels the control shows.</summary>
+    Private Function Pantalla(c As Control) As String
+        Using bm As New Drawing.Bitmap(c.Width, c.Height)
+            c.DrawToBitmap(bm, New Drawing.Rectangle(0, 0, c.Width, c.Height))
+            Return String.Join(",", From x In Enumerable.Range(0, bm.Width) From y In Enumerable.Range(0, bm.Height) Select bm.GetPixel(x, y).ToArgb())
+        End Using
+    End Function
+
     Private Sub CerrarMenu()
         If Formularios.Form11.Visible Then Formularios.Form11.Hide()
     End Sub
@@ -16,7 +24,11 @@ Public Class UsuariosTests
         Ajustes.CodUsua = "" : Ajustes.DesUsua = "" : Ajustes.CodNivl = ""
         Dim f = NuevoForm1()
         f.TextBox1.Text = "002"
+        ' The password box masks what is typed: "***" and "002" look the same.
+        f.TextBox2.Text = "***"
+        Dim mascara = Pantalla(f.TextBox2)
         f.TextBox2.Text = "002"
+        Assert.Equal(mascara, Pantalla(f.TextBox2))
         Clic(f.Button1)
         Assert.Equal("002", Ajustes.CodUsua)
         Assert.Equal("002", Usuarios.CodUsua)
