@@ -1,7 +1,6 @@
 Imports System.ServiceModel.Security
 Imports System.Data.SqlClient
 Imports System.Reflection
-Imports TELREVEX.TELREVEX_SERVICE
 Imports System.ServiceModel
 Partial Module Reportes_Formatos
 
