@@ -2,7 +2,7 @@ Imports System.ServiceModel.Security
 Imports System.Data.SqlClient
 Imports System.Reflection
 Imports System.ServiceModel
-Partial Module Reportes_Formatos
+Module Reportes_Formatos
 
     ''' <summary>
     ''' Creates every report format in turn; an exception skips all later ones.
