@@ -222,8 +222,7 @@ Module Visor
             cmd = New SqlClient.SqlCommand("SELECT * FROM TelrevexVisorProd WHERE (1=1) " & SQL)
             cmd.Connection = cnn
             If Not Estacion_F = "" Then cmd.Parameters.AddWithValue("@EstacionF", Estacion_F)
-            Dim existe As Integer = cmd.ExecuteNonQuery()
-            If existe <> 0 Then
+            If cmd.ExecuteNonQuery() <> 0 Then
                 Using dt As New DataTable()
                     Using adapter As New SqlClient.SqlDataAdapter(cmd)
                         adapter.Fill(dt)
