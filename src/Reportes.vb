@@ -45,8 +45,7 @@ Module Reportes
         Dim Password As String
 
 
-        Dim VERSION_RP As String = "IdVersion"
-        Versn = VerCampoSaconf(VERSION_RP)
+        Versn = VerCampoSaconf("IdVersion")
 
         Dim tabla As DataTable = MostrarConexEstatus1()
         ' Row 0 is required; an empty table throws here, before anything prints.
