@@ -35,16 +35,16 @@ Module Maestro_Productos
 
         Conexion()
         Try
-            Dim Cmd_381 As New SqlClient.SqlCommand(Str_sql, cnn)
+            Dim CmdSql As New SqlClient.SqlCommand(Str_sql, cnn)
             ' Both parameters are always added, even when unused; a Nothing argument is sent as an
             ' empty string.
-            Cmd_381.Parameters.AddWithValue("@Filtro", If(Filtro_F, ""))
-            Cmd_381.Parameters.AddWithValue("@CodUbic", If(CodUbic_F, ""))
-            If Cmd_381.ExecuteNonQuery Then
-                Using Dtbl381 As New DataTable
-                    Using Dadp381 As New SqlClient.SqlDataAdapter(Cmd_381)
-                        Dadp381.Fill(Dtbl381)
-                        Return Dtbl381
+            CmdSql.Parameters.AddWithValue("@Filtro", If(Filtro_F, ""))
+            CmdSql.Parameters.AddWithValue("@CodUbic", If(CodUbic_F, ""))
+            If CmdSql.ExecuteNonQuery Then
+                Using Dtbl As New DataTable
+                    Using Dadp As New SqlClient.SqlDataAdapter(CmdSql)
+                        Dadp.Fill(Dtbl)
+                        Return Dtbl
                     End Using
                 End Using
             Else
@@ -89,14 +89,14 @@ Module Maestro_Productos
 
         Conexion()
         Try
-            Dim Cmd_381 As New SqlClient.SqlCommand(Str_sql, cnn)
-            Cmd_381.Parameters.AddWithValue("@CodProd", If(CodProd_F, ""))
-            Cmd_381.Parameters.AddWithValue("@CodUbic", If(CodUbic_F, ""))
-            If Cmd_381.ExecuteNonQuery Then
-                Using Dtbl381 As New DataTable
-                    Using Dadp381 As New SqlClient.SqlDataAdapter(Cmd_381)
-                        Dadp381.Fill(Dtbl381)
-                        Return Dtbl381
+            Dim CmdSql As New SqlClient.SqlCommand(Str_sql, cnn)
+            CmdSql.Parameters.AddWithValue("@CodProd", If(CodProd_F, ""))
+            CmdSql.Parameters.AddWithValue("@CodUbic", If(CodUbic_F, ""))
+            If CmdSql.ExecuteNonQuery Then
+                Using Dtbl As New DataTable
+                    Using Dadp As New SqlClient.SqlDataAdapter(CmdSql)
+                        Dadp.Fill(Dtbl)
+                        Return Dtbl
                     End Using
                 End Using
             Else
