@@ -11,7 +11,7 @@ Public Class Form5
     Dim DragDropTreeView As Boolean
     Dim NodoOrigen As TreeNode
 
-    Private Sub Form19_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Permisologia.CodMod = "5"
         Permisologia.Autorizado = "2"
         Permisologia.ActualizarTelrevexPerMod()
