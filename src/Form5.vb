@@ -183,8 +183,7 @@ Public Class Form5
         If Not IsNothing(TreeView1.SelectedNode) Then
             Dim SplitNodo() As String
             Descrip.Descrip = TreeView2.SelectedNode.Text
-            Dim Modulo As String = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
-            CodModulo.CodMod = Modulo
+            CodModulo.CodMod = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
             SplitNodo = Split(TreeView1.SelectedNode.Text, " ")
             CodNivel.CodNivel = SplitNodo(0)
             ' Resp "1" grants access and "0" denies it. Icon 3 marks a granted top module, 4 a
@@ -207,8 +206,7 @@ Public Class Form5
             For i As Integer = 0 To Nodo.Nodes.Count - 1
                 Nodo.Nodes(i).ImageIndex = 4
                 Descrip.Descrip = Nodo.Nodes(i).Text
-                Dim Modulo2 As String = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
-                CodModulo.CodMod = Modulo2
+                CodModulo.CodMod = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
                 Permisologia.ModificarPerMod(Respuesta, CodNivel, CodModulo)
             Next
         Else
@@ -219,8 +217,7 @@ Public Class Form5
         If Not IsNothing(TreeView1.SelectedNode) Then
             Dim SplitNodo() As String
             Descrip.Descrip = TreeView2.SelectedNode.Text
-            Dim Modulo As String = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
-            CodModulo.CodMod = Modulo
+            CodModulo.CodMod = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
             SplitNodo = Split(TreeView1.SelectedNode.Text, " ")
             ' Group "1" can never be denied the node named "Permisologia".
             If SplitNodo(0) = "1" And TreeView2.SelectedNode.Text = "Permisologia" Then
@@ -238,8 +235,7 @@ Public Class Form5
             For i As Integer = 0 To Nodo.Nodes.Count - 1
                 Nodo.Nodes(i).ImageIndex = 5
                 Descrip.Descrip = Nodo.Nodes(i).Text
-                Dim Modulo2 As String = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
-                CodModulo.CodMod = Modulo2
+                CodModulo.CodMod = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
                 Permisologia.ModificarPerMod(Respuesta, CodNivel, CodModulo)
             Next
         Else
@@ -257,8 +253,7 @@ Public Class Form5
             ' The root has no module row. It is skipped, but its children are still visited.
             If Nodo.Level <> 0 Then
                 Descrip.Descrip = Nodo.Text
-                Dim Modulo As String = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
-                CodModulo.CodMod = Modulo
+                CodModulo.CodMod = Permisologia.MostrarTelrevexMod(Descrip).Rows(0).Item("CodMod").ToString
                 ' Rows(0) throws if there is no permission row for this group and module pair.
                 Dim Respuesta As String = Permisologia.MostrarTelrevexPerMod(CodNivel, CodModulo).Rows(0).Item("Resp").ToString
                 If Respuesta = 0 Then
