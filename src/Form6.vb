@@ -16,8 +16,7 @@ Public Class Form6
             .Width = 300
             .DisplayIndex = 3
             .ToString()
-            Dim Resp As String = ""
-            cbo.DataSource = Usuarios.MostrarUsuarios(Resp, "")
+            cbo.DataSource = Usuarios.MostrarUsuarios("", "")
             cbo.ValueMember = "CodUsua"
             cbo.DisplayMember = "Descrip"
             ' Added once its list is set, so the rows the grid already holds get cells that offer it.
@@ -59,12 +58,10 @@ Public Class Form6
     Private Sub MultiData_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles MultiData.CellEndEdit
         'Despues de cambiar el cbo se hace la asignacion del dato
         Dim filaSelected As DataGridViewRow = MultiData.CurrentRow
-        Dim Cuenta As String
         ' The hidden CodUsua cell gets the code, not the description, whichever of the two the
         ' combo left as its value.
         If MultiData.Columns(e.ColumnIndex).Name = "Usuario por defecto" Then
-            Cuenta = Convert.ToString(BuscarUsuario("Descrip", filaSelected.Cells("Usuario por defecto").Value, "CodUsua"))
-            filaSelected.Cells("CodUsua").Value = Cuenta
+            filaSelected.Cells("CodUsua").Value = Convert.ToString(BuscarUsuario("Descrip", filaSelected.Cells("Usuario por defecto").Value, "CodUsua"))
         End If
         Select Case e.ColumnIndex
             ' Index 4 is taken to be the Permite column; adding or removing a bound column shifts
