@@ -87,11 +87,9 @@ Module Email_Installer
                 EmailSaint.Puerto = dr("IMailPort").ToString
             End If
             Dim Pass64() As Byte
-            Dim PWD As String
             Dim enc As New System.Text.ASCIIEncoding
             Pass64 = System.Convert.FromBase64String(PassB64)
-            PWD = enc.GetString(Pass64)
-            EmailSaint.Password = PWD
+            EmailSaint.Password = enc.GetString(Pass64)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error al ver configuracion de email", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -159,7 +157,6 @@ Module Email_Installer
         Dim IPAddr As String = ""
         Dim PCIpv4 As String = ""
         Dim PCIpv6 As String = ""
-        Dim IP As String
         Dim adressPC As IPAddress() = Dns.GetHostEntry(My.Computer.Name).AddressList
         PCIpv4 = adressPC.FirstOrDefault(Function(i) i.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork).ToString
         Dim adress As IPAddress() = Dns.GetHostByName(My.Computer.Name).AddressList
@@ -168,12 +165,10 @@ Module Email_Installer
         Next
 
         If IPAddress.TryParse(PCIpv6, LocalIPAddr) Then
-            IP = PCIpv6
-            IPAddr = IP
+            IPAddr = PCIpv6
 
         Else
-            IP = PCIpv4
-            IPAddr = IP
+            IPAddr = PCIpv4
         End If
         Return IPAddr
     End Function
