@@ -197,9 +197,8 @@ Module Email_Installer
         Else
             Puerto = "25"
         End If
-        Dim Servidor As String = "helpdesk@correo.example"
+        Dim CorreoSal As String = "helpdesk@correo.example"
         Dim PswCorreo As String = "SMTP_PASSWORD_PLACEHOLDER"
-        Dim EmailServidor As String = Puerto
         Dim ServidorSMTP As String = "smtp.gmail.com"
         Dim Destinatario As String = "soporte@proveedor.example"
 
@@ -224,9 +223,9 @@ Module Email_Installer
         Dim smtp As New SmtpClient
 
         Try
-            smtp.Credentials = New Net.NetworkCredential(Servidor, _Pass)
+            smtp.Credentials = New Net.NetworkCredential(CorreoSal, _Pass)
             smtp.Host = ServidorSMTP
-            smtp.Port = EmailServidor
+            smtp.Port = Puerto
             smtp.EnableSsl = True
             correo.To.Add(Destinatario)
             correo.CC.Add(ConCopiaA)
@@ -296,25 +295,25 @@ Module Email_Installer
             Adjunto = New Net.Mail.Attachment(RutaAdjunto)
         End If
 
-        Dim Servidor As String = EmailSaint.Email
+        Dim CorreoSal As String = EmailSaint.Email
         Dim PswCorreo As String = EmailSaint.Password
-        Dim EmailServidor As String = EmailSaint.Puerto
+        Dim Puerto As String = EmailSaint.Puerto
         Dim ServidorSMTP As String = EmailSaint.Host
         Dim De As String = EmailSaint.Titulo
         'mails
         Dim correo As New MailMessage
         Dim smtp As New SmtpClient
         Try
-            smtp.Credentials = New Net.NetworkCredential(Servidor, PswCorreo)
+            smtp.Credentials = New Net.NetworkCredential(CorreoSal, PswCorreo)
             smtp.Host = ServidorSMTP
-            smtp.Port = EmailServidor
+            smtp.Port = Puerto
             If LCase(ServidorSMTP) Like "*smtp*" Then
                 smtp.EnableSsl = True
             Else
                 smtp.EnableSsl = False
             End If
 
-            correo.From = New MailAddress(Servidor, De, System.Text.Encoding.UTF8)
+            correo.From = New MailAddress(CorreoSal, De, System.Text.Encoding.UTF8)
             correo.To.Add(CorreoDestino)
             If ConCopiaA <> "" Then
                 correo.CC.Add(ConCopiaA)
