@@ -44,7 +44,7 @@ Module Auditoria
     ''' Adds one audit row. FechaCaso comes from the server clock through GETDATE(), not from the
     ''' client.
     ''' </summary>
-    Public Sub InsertarRegAudi(ByVal Usuario As Propiedades, ByVal Caso As Propiedades, ByVal NumeroD As Propiedades, ByVal NumeroN As propiedades, ByVal Modulo As Propiedades)
+    Public Sub InsertarRegAudi(ByVal Usuario As Propiedades, ByVal Caso As Propiedades, ByVal NumeroD As Propiedades, ByVal NumeroN As Propiedades, ByVal Modulo As Propiedades)
         Conexion()
         Dim StrAuditi = "Use TELREVEX
                  Insert Into TelrevexAudi (Usuario,Estacion,FechaCaso,Caso,NroDocument,NroDocAfect,Modulo,Empresa) Values(
@@ -103,7 +103,7 @@ Module Auditoria
         End Try
     End Function
 
-    Public Function MostrarAudiFiltrado(byval Fdesde as propiedades, byval Fhasta as propiedades) As DataTable
+    Public Function MostrarAudiFiltrado(ByVal Fdesde As Propiedades, ByVal Fhasta As Propiedades) As DataTable
         Try
             Conexion()
             cmd = New SqlClient.SqlCommand("Use TELREVEX
