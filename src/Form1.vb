@@ -194,7 +194,7 @@ Public Class Form1
 
     '------ Ir al Txtbox2 (password) ------
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             TextBox2.Focus()
         End If
@@ -203,7 +203,7 @@ Public Class Form1
     '------ Ir al Btn Acceder -------
     Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
         ' Handled keeps the Enter key from reaching the box; it only moves on to the button.
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             Button1.Focus()
         End If
