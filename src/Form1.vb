@@ -276,11 +276,9 @@ Public Class Form1
 
     Sub Acceder()
         Dim Logueo As Integer
-        Dim NbreUsuario As String = ConsultarUsuario(TextBox1.Text, TextBox2.Text)
 
-        ' 1 means signed in, 0 wrong password, 2 unknown user; any other number does nothing, and
-        ' non-numeric text throws here.
-        Logueo = NbreUsuario
+        ' 1 means signed in, 0 wrong password, 2 unknown user; any other number does nothing.
+        Logueo = ConsultarUsuario(TextBox1.Text, TextBox2.Text)
         ' Runs before the login result is checked, so the higher-version prompt can appear even
         ' for a wrong password.
         Dim vsv As String = ActualizarVersion()
