@@ -267,11 +267,9 @@ Module Utilitarios
 #Region "Cadenas SQL"
 
     Public Function CadSQL(ByRef Cadena As String) As String
-        Dim c As String
         ' Doubles each single quote so the text can sit inside a quoted SQL literal: it's becomes
         ' it''s. The caller still adds the outer quotes.
-        c = Replace(Cadena, "'", "''")
-        Return c
+        Return Replace(Cadena, "'", "''")
     End Function
 #End Region
 
@@ -418,9 +416,7 @@ Module Utilitarios
     ''' </summary>
     Function QuitarSaltosLinea(ByVal texto As String, caracterReemplazar As String) As String
         ' Reemplaza tanto '\r' como '\n' por un caracter
-        Dim retorno As String
-        retorno = Replace(Replace(texto, vbLf, caracterReemplazar), vbCr, caracterReemplazar)
-        Return retorno
+        Return Replace(Replace(texto, vbLf, caracterReemplazar), vbCr, caracterReemplazar)
     End Function
 
 #End Region
@@ -619,9 +615,8 @@ Module Utilitarios
             objApp.quit
             objApp = Nothing
 
-            Dim Exc As String = "EXCEL"
             ' Ends the processes named EXCEL that were not running before this import.
-            CerrarEjecAct(Exc, ExcelPrevios)
+            CerrarEjecAct("EXCEL", ExcelPrevios)
 
             MsgError = ""
             Return Dt_Carga
