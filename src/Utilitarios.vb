@@ -531,8 +531,8 @@ Module Utilitarios
         Dim objApp As Object
         Dim ObjP As Object
         Dim obJH As Object
-        Dim i, ColIni, ColFin, FilIni, FilFin, Fil_aux As Integer
-        Dim Col_Nom As String = ""
+        Dim i, ColIni, ColFin, FilIni, FilFin, Col_aux As Integer
+        Dim Hoja_Nom As String = ""
         Dim Valor As String = ""
         Dim Dato_Cell1 As String = "A1"
         Dim Dato_Cell2 As String = "T1"
@@ -548,8 +548,8 @@ Module Utilitarios
             Dim ExcelPrevios As New List(Of Integer)(Process.GetProcessesByName("EXCEL").Select(Function(p) p.Id))
             objApp = CreateObject("Excel.Application")
             ObjP = objApp.Workbooks.Open(Ruta)
-            Col_Nom = ObjP.Sheets(1).Name
-            obJH = ObjP.Sheets(Col_Nom)
+            Hoja_Nom = ObjP.Sheets(1).Name
+            obJH = ObjP.Sheets(Hoja_Nom)
 
             ' Rangos de búsquedas
             ColIni = obJH.Range(Dato_Cell1).Column
@@ -558,9 +558,9 @@ Module Utilitarios
             ' The last row is taken from the sheet's last used cell, so formatted but empty rows
             ' below the data are still visited.
             FilFin = obJH.Cells.SpecialCells(Excel.XlCellType.xlCellTypeLastCell).Row ' Número de filas
-            ' Despite its name, Fil_aux holds the first column index (A). It is used to reset the
-            ' column sweep for each row and to read the key cell of each row.
-            Fil_aux = ColIni
+            ' Col_aux holds the first column index (A). It is used to reset the column sweep for
+            ' each row and to read the key cell of each row.
+            Col_aux = ColIni
             ' Row 1 is the header row. The values in A1 to T1 become the DataTable column names,
             ' and blank headers are skipped.
             i = FilIni ' Fila de titulos
@@ -579,11 +579,11 @@ Module Utilitarios
                 End If
                 ColIni = ColIni + 1
             End While
-            ColIni = Fil_aux
+            ColIni = Col_aux
             FilIni = FilIni + 1
             While (FilIni <= FilFin)   'Barrido Filas
                 Dim Registro = Dt_Carga.NewRow()
-                Dim Fila_Nom As String = Trim(obJH.Cells(FilIni, Fil_aux).value)
+                Dim Fila_Nom As String = Trim(obJH.Cells(FilIni, Col_aux).value)
                 Progresbar.Value = FilIni
                 ' Rows whose column A cell is blank are skipped entirely, even when other columns
                 ' have values.
@@ -599,7 +599,7 @@ Module Utilitarios
                         ColIni = ColIni + 1
                     End While
                     Dt_Carga.Rows.Add(Registro)
-                    ColIni = Fil_aux
+                    ColIni = Col_aux
                 End If
                 FilIni = FilIni + 1
                 'LABEL % DE AVANCE
