@@ -473,9 +473,9 @@ Module Utilitarios
                         If Columna_Nom <> "" Then
                             Ind_ExcelCol += 1
                             If Columna_Nom = "CodItem" Or Columna_Nom = "Descrip" Then
-                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormaT = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
+                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
                             Else
-                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormaT = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
+                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
                             End If
                             Libro.Cells(I_Row + 2, Ind_ExcelCol) = DGV(Columna_Nom, I_Row).Value
                         End If
