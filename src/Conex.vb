@@ -368,11 +368,11 @@ Module Conex
     Sub ModificarEmpConex()
         Try
             Dim DtCon As DataTable = MostrarConexiones() 'Cargo mi DataTable con todo el contenido de mi TxTConex
-            Dim iColstatus As Integer
+            Dim iColDescrip As Integer
             'Buscamos el indice de la columna Descrip en nuestro txT
             For Each col As DataColumn In DtCon.Columns
                 If col.ColumnName = "Descrip" Then
-                    iColstatus = DtCon.Columns.IndexOf(col)
+                    iColDescrip = DtCon.Columns.IndexOf(col)
                 End If
             Next
 
@@ -381,7 +381,7 @@ Module Conex
             ' server.
             Filtros = DtCon.Select("DesBD='" & Replace(Form2.Label7.Text, "'", "''") & "' AND App='TELREVEX'")
             For Each filtro As DataRow In Filtros
-                filtro.SetField(iColstatus, Form2.TextBox5.Text) ' Modificamos descripción
+                filtro.SetField(iColDescrip, Form2.TextBox5.Text) ' Modificamos descripción
             Next
             GuardarTablaEnTxT(DtCon) 'Guardamos los cambios en txT
         Catch ex As Exception
