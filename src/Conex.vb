@@ -315,7 +315,7 @@ Module Conex
                     If j <= dt.Columns.Count - 1 Then
                         NewRow.Item(j) = Encriptacion.Desencriptar(Lineas(i).Split("|")(j)) 'Se va llenando datos en nuestra nueva fila
                     Else
-                        Throw New Exception("El número de columnas en fila " & i + 0 & "es mayor que la cantidad de columnas en el encabezado.")
+                        Throw New Exception("El número de columnas en fila " & i & "es mayor que la cantidad de columnas en el encabezado.")
                     End If
                 Next
                 dt.Rows.Add(NewRow) 'Se van agregando al Datatable las filas nuevas
