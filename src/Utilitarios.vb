@@ -442,7 +442,7 @@ Module Utilitarios
 
         Dim ExcelApp As New Microsoft.Office.Interop.Excel.Application
         Try
-            Dim Libro As Excel.Worksheet = ExcelApp.Workbooks.Add.Worksheets("Hoja1")
+            Dim Hoja As Excel.Worksheet = ExcelApp.Workbooks.Add.Worksheets("Hoja1")
             'EXPORTAR TITULOS DE COLUMNAS
             Dim Ind_ExcelCol As Integer = 0 'Ind Columnas Excel 
             ' Only visible columns are exported. Ind_ExcelCol counts only those, so the sheet has
@@ -451,13 +451,13 @@ Module Utilitarios
                 If Columna.Visible = True Then
                     Dim Columna_Titulo As String = Trim(Columna.HeaderText.ToString)
                     Ind_ExcelCol += 1
-                    Libro.Cells(1, Ind_ExcelCol) = Columna_Titulo
-                    Libro.Cells(1, Ind_ExcelCol).Interior.Color = Drawing.Color.DarkGreen
-                    Libro.Cells(1, Ind_ExcelCol).Font.Color = Drawing.Color.White
-                    Libro.Cells(1, Ind_ExcelCol).Font.Bold = True
-                    Libro.Cells(1, Ind_ExcelCol).Font.Size = 9
-                    Libro.Cells(1, Ind_ExcelCol).Font.Name = "Tahoma"
-                    Libro.Cells(1, Ind_ExcelCol).HorizontalAlignment = 3
+                    Hoja.Cells(1, Ind_ExcelCol) = Columna_Titulo
+                    Hoja.Cells(1, Ind_ExcelCol).Interior.Color = Drawing.Color.DarkGreen
+                    Hoja.Cells(1, Ind_ExcelCol).Font.Color = Drawing.Color.White
+                    Hoja.Cells(1, Ind_ExcelCol).Font.Bold = True
+                    Hoja.Cells(1, Ind_ExcelCol).Font.Size = 9
+                    Hoja.Cells(1, Ind_ExcelCol).Font.Name = "Tahoma"
+                    Hoja.Cells(1, Ind_ExcelCol).HorizontalAlignment = 3
                 End If
             Next
             'EXPORTAR LOS DATOS DE GRID
@@ -473,11 +473,11 @@ Module Utilitarios
                         If Columna_Nom <> "" Then
                             Ind_ExcelCol += 1
                             If Columna_Nom = "CodItem" Or Columna_Nom = "Descrip" Then
-                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
+                                Hoja.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "@" 'PONER FORMATO DE TEXTO A LAS COLUMNAS (COD_ITEM, DESCRIP)
                             Else
-                                Libro.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
+                                Hoja.Cells(I_Row + 2, Ind_ExcelCol).NumberFormat = "#,##0.00##" 'PONER FORMATO DE NUMERO A LAS COLUMNAS DECIMALES 
                             End If
-                            Libro.Cells(I_Row + 2, Ind_ExcelCol) = DGV(Columna_Nom, I_Row).Value
+                            Hoja.Cells(I_Row + 2, Ind_ExcelCol) = DGV(Columna_Nom, I_Row).Value
                         End If
                     End If
                 Next
@@ -491,21 +491,21 @@ Module Utilitarios
                 Label1.Text = fila.Cells("Descrip").Value
                 Label2.Text = Cont_Porcent & "%  Completado"
             Next
-            Libro.Columns.AutoFit()
-            Libro.Cells(1, 1).Activate()
+            Hoja.Columns.AutoFit()
+            Hoja.Cells(1, 1).Activate()
 
             ' Si el archivo exist Elimino
             If File.Exists(Rut) Then
                 File.Delete(Rut)
             End If
             'Guardo como....)
-            Libro.SaveAs(Rut)
+            Hoja.SaveAs(Rut)
             ' The saved file is opened again and Excel is left visible for the user. The
             ' application is not quit here.
             ExcelApp.Workbooks.Open(Rut)
             ExcelApp.Visible = True
 
-            Libro = Nothing
+            Hoja = Nothing
             ExcelApp = Nothing
             Label3.Refresh()
             Label3.Text = (Contador & " registros cargados ")
