@@ -450,8 +450,8 @@ Public Class Form14
     End Sub
 
     Private Sub TextBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox4.KeyPress
-        ' Enter (13) is handled so the multiline supplier box never keeps a line break.
-        If Asc(e.KeyChar) = 13 Then
+        ' Enter is handled so the multiline supplier box never keeps a line break.
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             FiltrarProdServ()
             TextBox5.Focus()
@@ -459,7 +459,7 @@ Public Class Form14
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             FiltrarProdServ()
         End If
@@ -660,10 +660,10 @@ Public Class Form14
         Or TextBox6.Text <> "0,00" Or TextBox7.Text <> "0,00" Or TextBox8.Text <> "0,00" Then
             Beep()
 
-            If MsgBox("Esta Seguro de Aumentar" & Chr(13) & _
-                      "Precio 1: " & TextBox1.Text & " y " & TextBox6.Text & "  " & TipoBase1 & Chr(13) & _
-                      "Precio 2: " & TextBox2.Text & " y " & TextBox7.Text & "  " & TipoBase2 & Chr(13) & _
-                      "Precio 3: " & TextBox3.Text & " y " & TextBox8.Text & "  " & TipoBase3 & Chr(13) _
+            If MsgBox("Esta Seguro de Aumentar" & vbCr & _
+                      "Precio 1: " & TextBox1.Text & " y " & TextBox6.Text & "  " & TipoBase1 & vbCr & _
+                      "Precio 2: " & TextBox2.Text & " y " & TextBox7.Text & "  " & TipoBase2 & vbCr & _
+                      "Precio 3: " & TextBox3.Text & " y " & TextBox8.Text & "  " & TipoBase3 & vbCr _
                       , MsgBoxStyle.Question + MsgBoxStyle.YesNo _
                       , "Cambio de Precios") = MsgBoxResult.Yes Then
 
