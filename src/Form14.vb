@@ -1343,9 +1343,6 @@ Public Class Form14
                 Fila.Cells("PrecioU1").Style.ForeColor = Color.White
                 Fila.Cells("PrecioU2").Style.ForeColor = Color.White
                 Fila.Cells("PrecioU3").Style.ForeColor = Color.White
-                Fila.Cells("PrecioU1").Style.ForeColor = Color.White
-                Fila.Cells("PrecioU2").Style.ForeColor = Color.White
-                Fila.Cells("PrecioU3").Style.ForeColor = Color.White
 
                 Fila.Cells("PrecioU1").ReadOnly = True
                 Fila.Cells("PrecioU2").ReadOnly = True
