@@ -1030,10 +1030,7 @@ Public Class Form14
             Dim MtoTax As Decimal = Fila.Cells("MtoTax").FormattedValue
             Dim EsExento As Integer = Fila.Cells("EsExento").FormattedValue
             Dim NuevoCostoSSImp As Decimal
-            Dim Monto As Decimal = NueCost
-            Dim TotalConSinMtoTax As Decimal = MontoConSinImp(Monto, MtoTax, EsExento)
-            NueCost = Monto
-            NuevoCostoSSImp = TotalConSinMtoTax
+            NuevoCostoSSImp = MontoConSinImp(NueCost, MtoTax, EsExento)
             Fila.Cells(e.ColumnIndex).Value = Format(NuevoCostoSSImp, "####0.00##")
             ' Once a cell has been edited by hand, the percentage block stays locked until a
             ' rebind or cancel re-enables it.
@@ -1238,8 +1235,7 @@ Public Class Form14
             ProgressBar1.Maximum = Filas
             ProgressBar1.Value = 0
 
-            Dim Filtro As String = ""
-            DTTasa = MostrarProdServMasivo(Filtro, "", "", ProdServ.EsServ, 0, False)
+            DTTasa = MostrarProdServMasivo("", "", "", ProdServ.EsServ, 0, False)
             For Each col As DataColumn In DT.Columns
                 Port = Trim(col.ColumnName.ToString)
                 If Port = "Codigo" Then
@@ -1431,8 +1427,7 @@ Public Class Form14
         For x As Integer = 0 To ServProd.RowCount - 1
             Dim MtoTax As Decimal = ServProd.Rows(x).Cells("MtoTax").FormattedValue
             Dim EsExe As Integer = ServProd.Rows(x).Cells("EsExento").FormattedValue
-            Dim TotalConSinMtoTax As Decimal = MontoConSinImp(Monto, MtoTax, EsExe)
-            ServProd.Rows(x).Cells(ColumEnt).Value = Format(TotalConSinMtoTax, "####0.00##")
+            ServProd.Rows(x).Cells(ColumEnt).Value = Format(MontoConSinImp(Monto, MtoTax, EsExe), "####0.00##")
         Next
     End Sub
 
@@ -1447,8 +1442,7 @@ Public Class Form14
             If FilaEnt <= x Then
                 Dim MtoTax As Decimal = ServProd.Rows(x).Cells("MtoTax").FormattedValue
                 Dim EsExe As Integer = ServProd.Rows(x).Cells("EsExento").FormattedValue
-                Dim TotalConSinMtoTax As Decimal = MontoConSinImp(Monto, MtoTax, EsExe)
-                ServProd.Rows(x).Cells(ColumEnt).Value = Format(TotalConSinMtoTax, "####0.00##")
+                ServProd.Rows(x).Cells(ColumEnt).Value = Format(MontoConSinImp(Monto, MtoTax, EsExe), "####0.00##")
             End If
         Next
 
@@ -1464,8 +1458,7 @@ Public Class Form14
             If FilaEnt >= x Then
                 Dim MtoTax As Decimal = ServProd.Rows(x).Cells("MtoTax").FormattedValue
                 Dim EsExe As Integer = ServProd.Rows(x).Cells("EsExento").FormattedValue
-                Dim TotalConSinMtoTax As Decimal = MontoConSinImp(Monto, MtoTax, EsExe)
-                ServProd.Rows(x).Cells(ColumEnt).Value = Format(TotalConSinMtoTax, "####0.00##")
+                ServProd.Rows(x).Cells(ColumEnt).Value = Format(MontoConSinImp(Monto, MtoTax, EsExe), "####0.00##")
             End If
         Next
     End Sub
