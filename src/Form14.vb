@@ -1004,16 +1004,16 @@ Public Class Form14
                 e.Handled = True
             End If
         End If
-        ' [Enum] is the position of the first comma, counted from the end of the text. For
+        ' PosComa is the position of the first comma, counted from the end of the text. For
         ' "12,3456" the reversed text is "6543,21" and the comma is at 5, so the next key press
         ' clears the box. "12,345" gives 4 and is kept. The check sees the text before the pressed
         ' key is added.
-        Dim [Enum] As Integer
+        Dim PosComa As Integer
         If InStr(1, Cajon.Text, ",", CompareMethod.Binary) > 0 Then
-            [Enum] = InStrRev(StrReverse(Cajon.Text), ",", , CompareMethod.Binary)
+            PosComa = InStrRev(StrReverse(Cajon.Text), ",", , CompareMethod.Binary)
         End If
         Cajon.MaxLength = 15
-        If [Enum] > 4 Then
+        If PosComa > 4 Then
             Cajon.Text = ""
         End If
     End Sub
