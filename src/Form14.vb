@@ -1214,13 +1214,13 @@ Public Class Form14
     Function AgregarDatosExcel(ByVal DT As DataTable) As String
         Try
             Dim IdTaxG As String = ""
-            Dim IdTax As String = ""
+            Dim CodExcel As String = ""
             Dim Desc As String = ""
-            Dim Tasa As String = ""
-            Dim Port As String = ""
-            Dim DTTasa As New DataTable
+            Dim CodGrid As String = ""
+            Dim ColExcel As String = ""
+            Dim DTProdServ As New DataTable
             Dim CostoImp As String
-            Dim TasaD As Decimal = 0
+            Dim MontoExcel As Decimal = 0
 
             Panel1.Visible = True
 
@@ -1235,17 +1235,17 @@ Public Class Form14
             ProgressBar1.Maximum = Filas
             ProgressBar1.Value = 0
 
-            DTTasa = MostrarProdServMasivo("", "", "", ProdServ.EsServ, 0, False)
+            DTProdServ = MostrarProdServMasivo("", "", "", ProdServ.EsServ, 0, False)
             For Each col As DataColumn In DT.Columns
-                Port = Trim(col.ColumnName.ToString)
-                If Port = "Codigo" Then
+                ColExcel = Trim(col.ColumnName.ToString)
+                If ColExcel = "Codigo" Then
                     For Each fil As DataRow In DT.Rows
                         ProgressBar1.Value = Contador
-                        IdTax = fil(Port).ToString
+                        CodExcel = fil(ColExcel).ToString
 
-                        For Each fila As DataRow In DTTasa.Rows
+                        For Each fila As DataRow In DTProdServ.Rows
                             IdTaxG = fila("CodItem").ToString
-                            If IdTax = IdTaxG Then
+                            If CodExcel = IdTaxG Then
                                 ' DataTable.ImportRow keeps the row's RowState, and the edits in
                                 ' pass two then mark these rows Modified.
                                 CType(Me.ServProd.DataSource, DataTable).ImportRow(fila)
@@ -1269,25 +1269,25 @@ Public Class Form14
             For Each fil As DataRow In DT.Rows
                 ProgressBar1.Value = Contador
                 For Each col As DataColumn In DT.Columns
-                    Port = Trim(col.ColumnName.ToString)
+                    ColExcel = Trim(col.ColumnName.ToString)
                     For Each columna As DataGridViewColumn In ServProd.Columns
                         Desc = Trim(columna.HeaderText.ToString)
                         IdTaxG = Trim(columna.Name.ToString)
                         ' Matching uses HeaderText as it stands when this runs, not the column
                         ' Name: the headers VerGridProductos/VerGridServicios set.
-                        If Port = Desc Then
+                        If ColExcel = Desc Then
                             If Desc <> "Codigo" And Desc <> "Descripción" Then
-                                IdTax = fil("Codigo").ToString
+                                CodExcel = fil("Codigo").ToString
                                 For Each fila As DataGridViewRow In ServProd.Rows
-                                    Tasa = fila.Cells("CodItem").FormattedValue
-                                    If IdTax = Tasa Then
+                                    CodGrid = fila.Cells("CodItem").FormattedValue
+                                    If CodExcel = CodGrid Then
                                         ' A blank cell is written as 0.
-                                        CostoImp = If(Trim(fil(Port).ToString) = "", 0, fil(Port))
+                                        CostoImp = If(Trim(fil(ColExcel).ToString) = "", 0, fil(ColExcel))
 
                                         ' A value that is not a number leaves the grid cell as it was.
                                         If IsNumeric(CostoImp) Then
-                                            TasaD = CostoImp
-                                            fila.Cells(IdTaxG).Value = TasaD
+                                            MontoExcel = CostoImp
+                                            fila.Cells(IdTaxG).Value = MontoExcel
                                         End If
                                     End If
                                 Next
