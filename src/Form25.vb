@@ -4,7 +4,7 @@ Public Class Form25
     ''' FiltroMultiData must bind the data source first, because CargarMultiData indexes Columns(0)
     ''' and Columns(1) and needs at least two columns.
     ''' </summary>
-    Private Sub Form8_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form25_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Label1.Text = BotonPres
         FiltroMultiData()
         CargarMultiData()
@@ -95,7 +95,7 @@ Public Class Form25
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
         FiltroMultiData()
     End Sub
-    Private Sub Form8_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub Form25_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             e.SuppressKeyPress = True
             BotonPres = ""
