@@ -65,7 +65,6 @@ Public Class Form25
     End Sub
     Public Sub Seleccionar()
         Dim rSelect As DataGridViewRow
-        Dim valor As String
 
         rSelect = MultiData.CurrentRow
 
@@ -73,8 +72,7 @@ Public Class Form25
             If BotonPres <> "Productos y Servicios" And BotonPres <> "Usuarios" And BotonPres <> "Clientes" Then
                 ' Seleccion gets "code|description", e.g. "001|TORNILLOS". For the three excluded
                 ' callers it is left unchanged.
-                valor = rSelect.Cells(0).FormattedValue & "|" & rSelect.Cells(1).FormattedValue
-                Seleccion = valor
+                Seleccion = rSelect.Cells(0).FormattedValue & "|" & rSelect.Cells(1).FormattedValue
             End If
         End If
 
