@@ -63,7 +63,6 @@ Module Maestro_Masivo
     End Sub
     Public Function MostrarConfigMasivo() As DataTable
         Try
-            Dim Sql As DataTable
             Conexion()
             cmd = New SqlCommand("SELECT * FROM TelrevexConfigMasivo")
             cmd.Connection = cnn
@@ -73,8 +72,7 @@ Module Maestro_Masivo
                 Using tb As New DataTable()
                     Using da = New SqlDataAdapter(cmd)
                         da.Fill(tb)
-                        Sql = tb
-                        Return Sql
+                        Return tb
                     End Using
                 End Using
             End If
@@ -89,7 +87,6 @@ Module Maestro_Masivo
         ' An empty-grid request puts 1=0 into the WHERE clause. This returns no rows but still the
         ' full column set.
         If GridVacio = True Then MuestroGrid = 0 Else MuestroGrid = 1
-        Dim Sql As DataTable
         Dim StrSql As String = ""
         Dim Filtro As String = ""
         Dim CodProv As String = ""
@@ -188,8 +185,7 @@ FROM
                 Using tb As New DataTable()
                     Using da = New SqlDataAdapter(cmd)
                         da.Fill(tb)
-                        Sql = tb
-                        Return Sql
+                        Return tb
                     End Using
                 End Using
             End If
@@ -216,7 +212,6 @@ FROM
         End If
 
         Try
-            Dim Sql As DataTable
             Conexion()
             ' The CASE order makes the compound flag win over serials, and serials win over lot,
             ' when several flags are set.
@@ -235,8 +230,7 @@ FROM
                 Using tb As New DataTable()
                     Using da = New SqlDataAdapter(cmd)
                         da.Fill(tb)
-                        Sql = tb
-                        Return Sql
+                        Return tb
                     End Using
                 End Using
             End If
