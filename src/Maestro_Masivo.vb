@@ -443,7 +443,7 @@ IF NOT EXISTS(SELECT TOP 1 NumeroD FROM TelrevexControlZ WITH (NOLOCK) WHERE Cod
                 Progres.Value = iRow + 1
                 'Levanto Variables
                 Dim CodItem As String = LiteralTexto(Convert.ToString(.Cells("CodItem").FormattedValue))
-                Dim CodModTxt As String = LiteralTexto(Convert.ToString(CodMod))
+                Dim CodModTxt As String = LiteralTexto(CodMod)
                 Dim CostPro As String = LiteralNumero(.Cells("CostPro").Value)
                 Dim CostAct As String = LiteralNumero(.Cells("CostAct").Value)
                 Dim CostActO As String = LiteralNumero(.Cells("CostActO").Value)
