@@ -78,15 +78,15 @@ Public Class Form14
         Dim PS As New DataTable
         PS.Columns.Add("EsServ")
         PS.Columns.Add("Descrip")
-        Dim Well As DataRow
-        Well = PS.NewRow
-        Well("EsServ") = "0"
-        Well("Descrip") = "Productos"
-        PS.Rows.Add(Well)
-        Well = PS.NewRow
-        Well("EsServ") = "1"
-        Well("Descrip") = "Servicios"
-        PS.Rows.Add(Well)
+        Dim Fila As DataRow
+        Fila = PS.NewRow
+        Fila("EsServ") = "0"
+        Fila("Descrip") = "Productos"
+        PS.Rows.Add(Fila)
+        Fila = PS.NewRow
+        Fila("EsServ") = "1"
+        Fila("Descrip") = "Servicios"
+        PS.Rows.Add(Fila)
 
         ComboBox1.ValueMember = "EsServ"
         ComboBox1.DisplayMember = "Descrip"
@@ -360,7 +360,6 @@ Public Class Form14
         ServProd.Columns("Precio2").HeaderText = "Precio 2"
         ServProd.Columns("Precio3").HeaderText = "Precio 3"
 
-        ServProd.Columns("CostAct").DefaultCellStyle.Format = 3
         ServProd.Columns("CostAct").DefaultCellStyle.Format = "##0.00##"
         ServProd.Columns("Precio1").DefaultCellStyle.Format = "##0.00##"
         ServProd.Columns("Precio2").DefaultCellStyle.Format = "##0.00##"
@@ -418,9 +417,9 @@ Public Class Form14
     ''' made on the first call.
     ''' </summary>
     Private Sub ServProd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles ServProd.CellFormatting
-        Dim FontSizDouw As Integer = 8
+        Dim TamFuente As Integer = 8
         Dim CampoN As String = ServProd.Columns(e.ColumnIndex).Name.ToString
-        If FuentePrecios Is Nothing Then FuentePrecios = New Font(e.CellStyle.Font.Name, FontSizDouw, FontStyle.Bold)
+        If FuentePrecios Is Nothing Then FuentePrecios = New Font(e.CellStyle.Font.Name, TamFuente, FontStyle.Bold)
         If CampoN = "CostAct" Or CampoN = "CostPro" Or CampoN = "CostAnt" Or CampoN = "Precio1" Or CampoN = "Precio2" Or CampoN = "Precio3" Then
             e.CellStyle.Font = FuentePrecios
         End If
@@ -985,9 +984,9 @@ Public Class Form14
     Private Sub ServProd_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles ServProd.EditingControlShowing
         ' The cast assumes every editable column uses a text box editing control. The grid reuses
         ' that box, so the handler is taken off before it is added again.
-        Dim Onuestro As TextBox = CType(e.Control, TextBox)
-        RemoveHandler Onuestro.KeyPress, AddressOf Validar_Keypress
-        AddHandler Onuestro.KeyPress, AddressOf Validar_Keypress
+        Dim CajaTexto As TextBox = CType(e.Control, TextBox)
+        RemoveHandler CajaTexto.KeyPress, AddressOf Validar_Keypress
+        AddHandler CajaTexto.KeyPress, AddressOf Validar_Keypress
     End Sub
     Private Sub Validar_Keypress(sender As Object, e As KeyPressEventArgs)
         Dim letra As Char = e.KeyChar
@@ -1072,7 +1071,7 @@ Public Class Form14
     ''' </summary>
     Private Function EnviarCorreoPrecioMProd() As String
         Try
-            Dim correctst As String = ""
+            Dim Result As String = ""
 
             MostrarConfEmailSaint()
             Dim D1 As DataTable = MostrarEmail()
@@ -1140,9 +1139,9 @@ Public Class Form14
                     Throw New ArgumentException(RespCorreo)
                 End If
                 Prender()
-                correctst = "Email Enviado Con exito"
+                Result = "Email Enviado Con exito"
             End If
-            Return correctst
+            Return Result
 
         Catch ex As Exception
             BtnAcep1.Visible = True
