@@ -529,15 +529,14 @@ Public Class Form17
         KeyPres(TextBox1, e, ServProd, 1)
     End Sub
     Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
-        ' 13 is Enter.
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             FiltrarProdServ()
             TextBox3.Focus()
         End If
     End Sub
     Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             FiltrarProdServ()
         End If

@@ -263,8 +263,8 @@ Public Class Form18
     End Sub
 
     Private Sub ComboBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox1.KeyPress
-        ' Enter (13) is swallowed and moves focus to the symbol box.
-        If Asc(e.KeyChar) = 13 Then
+        ' Enter is swallowed and moves focus to the symbol box.
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             TextBox2.Focus()
         End If
