@@ -874,28 +874,28 @@ Public Class Form17
             If TipoConver = 1 Then
                 ' Only positive factor amounts in columns enabled by configuration are converted.
                 ' Zeros and disabled columns keep their current local value.
-                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CDec(CostAct / TasaCambio)), "####0.00##")
-                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CDec(CostPro / TasaCambio)), "####0.00##")
-                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CDec(CostAnt / TasaCambio)), "####0.00##")
+                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CostAct / TasaCambio), "####0.00##")
+                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CostPro / TasaCambio), "####0.00##")
+                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CostAnt / TasaCambio), "####0.00##")
 
-                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((CDec(Precio1 / TasaCambio)), "####0.00##")
-                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((CDec(Precio2 / TasaCambio)), "####0.00##")
-                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((CDec(Precio3 / TasaCambio)), "####0.00##")
-                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((CDec(PrecioU1 / TasaCambio)), "####0.00##")
-                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((CDec(PrecioU2 / TasaCambio)), "####0.00##")
-                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((CDec(PrecioU3 / TasaCambio)), "####0.00##")
+                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((Precio1 / TasaCambio), "####0.00##")
+                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((Precio2 / TasaCambio), "####0.00##")
+                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((Precio3 / TasaCambio), "####0.00##")
+                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((PrecioU1 / TasaCambio), "####0.00##")
+                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((PrecioU2 / TasaCambio), "####0.00##")
+                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((PrecioU3 / TasaCambio), "####0.00##")
 
             ElseIf TipoConver = 2 Then
-                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CDec(CostAct * TasaCambio)), "####0.00##")
-                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CDec(CostPro * TasaCambio)), "####0.00##")
-                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CDec(CostAnt * TasaCambio)), "####0.00##")
+                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CostAct * TasaCambio), "####0.00##")
+                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CostPro * TasaCambio), "####0.00##")
+                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CostAnt * TasaCambio), "####0.00##")
 
-                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((CDec(Precio1 * TasaCambio)), "####0.00##")
-                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((CDec(Precio2 * TasaCambio)), "####0.00##")
-                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((CDec(Precio3 * TasaCambio)), "####0.00##")
-                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((CDec(PrecioU1 * TasaCambio)), "####0.00##")
-                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((CDec(PrecioU2 * TasaCambio)), "####0.00##")
-                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((CDec(PrecioU3 * TasaCambio)), "####0.00##")
+                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((Precio1 * TasaCambio), "####0.00##")
+                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((Precio2 * TasaCambio), "####0.00##")
+                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((Precio3 * TasaCambio), "####0.00##")
+                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((PrecioU1 * TasaCambio), "####0.00##")
+                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((PrecioU2 * TasaCambio), "####0.00##")
+                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((PrecioU3 * TasaCambio), "####0.00##")
             End If
 
         Next
@@ -918,25 +918,25 @@ Public Class Form17
                 ' This is the same conversion as PrecioConImpuesto, after which the row's MtoTax
                 ' percent is taken out. Example: factor 73, rate 36,5, MtoTax 16, type 1 gives 2 /
                 ' 1,16, which the 0.00## format shows as 1,7241.
-                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CDec((CostAct / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CDec((CostPro / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CDec((CostAnt / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((CDec((Precio1 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((CDec((Precio2 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((CDec((Precio3 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((CDec((PrecioU1 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((CDec((PrecioU2 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((CDec((PrecioU3 / TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
+                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format(((CostAct / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format(((CostPro / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format(((CostAnt / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format(((Precio1 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format(((Precio2 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format(((Precio3 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format(((PrecioU1 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format(((PrecioU2 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format(((PrecioU3 / TasaCambio) / (1 + (IVA / 100))), "####0.00##")
             ElseIf TipoConver = 2 Then
-                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format((CDec((CostAct * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format((CDec((CostPro * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format((CDec((CostAnt * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format((CDec((Precio1 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format((CDec((Precio2 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format((CDec((Precio3 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format((CDec((PrecioU1 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format((CDec((PrecioU2 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
-                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format((CDec((PrecioU3 * TasaCambio) / (1 + (IVA / 100)))), "####0.00##")
+                If CostAct > 0 And EsCostActI = 1 Then row.Cells("CostAct").Value = Format(((CostAct * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If CostPro > 0 And EsCostProI = 1 Then row.Cells("CostPro").Value = Format(((CostPro * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If CostAnt > 0 And EsCostAntI = 1 Then row.Cells("CostAnt").Value = Format(((CostAnt * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio1 > 0 And EsPrecioI1 = 1 Then row.Cells("Precio1").Value = Format(((Precio1 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio2 > 0 And EsPrecioI2 = 1 Then row.Cells("Precio2").Value = Format(((Precio2 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If Precio3 > 0 And EsPrecioI3 = 1 Then row.Cells("Precio3").Value = Format(((Precio3 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU1 > 0 And EsPrecioUI1 = 1 Then row.Cells("PrecioU1").Value = Format(((PrecioU1 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU2 > 0 And EsPrecioUI2 = 1 Then row.Cells("PrecioU2").Value = Format(((PrecioU2 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
+                If PrecioU3 > 0 And EsPrecioUI3 = 1 Then row.Cells("PrecioU3").Value = Format(((PrecioU3 * TasaCambio) / (1 + (IVA / 100))), "####0.00##")
             End If
         Next
     End Sub
@@ -994,10 +994,10 @@ Public Class Form17
         Dim Monto As Decimal = CDec(ServProd.Rows(Row).Cells(Col).Value)
         Dim IVA As Decimal = CDec(ServProd.Rows(Row).Cells("MtoTax").Value)
         If TipoConver = 1 Then
-            Dim PrecioSI As Decimal = CDec(Monto / TasaDia)
+            Dim PrecioSI As Decimal = Monto / TasaDia
             If Not PrecioSI = 0 Then
                 If RadioButton1.Checked Then
-                    ServProd.Rows(Row).Cells(Col - 1).Value = Format((CDec(PrecioSI / (1 + (IVA / 100)))), "####0.00##")
+                    ServProd.Rows(Row).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
                     ServProd.Rows(Row).Cells(Col).Value = Format(ServProd.Rows(Row).Cells(Col).Value, "####0.00##")
                 Else
                     ServProd.Rows(Row).Cells(Col - 1).Value = Format((PrecioSI), "####0.00##")
@@ -1005,10 +1005,10 @@ Public Class Form17
                 End If
             End If
         ElseIf TipoConver = 2 Then
-            Dim PrecioCI As Decimal = CDec(Monto * TasaDia)
+            Dim PrecioCI As Decimal = Monto * TasaDia
             If Not PrecioCI = 0 Then
                 If RadioButton1.Checked Then
-                    ServProd.Rows(Row).Cells(Col - 1).Value = Format((CDec(PrecioCI / (1 + (IVA / 100)))), "####0.00##")
+                    ServProd.Rows(Row).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
                     ServProd.Rows(Row).Cells(Col).Value = Format(ServProd.Rows(Row).Cells(Col).Value, "####0.00##")
                 Else
                     ServProd.Rows(Row).Cells(Col - 1).Value = Format((PrecioCI), "####0.00##")
@@ -1040,43 +1040,43 @@ Public Class Form17
             Dim PrecioU3 As Decimal = row.Cells("PrecioU3").Value
 
             If TipoConver = 1 Then
-                Dim Result1 As Decimal = CDec(CostAct * TasaDia)
+                Dim Result1 As Decimal = CostAct * TasaDia
                 If Not Result1 = 0 Then row.Cells("CostActI").Value = Format(Result1, "####0.00##")
-                Dim Result2 As Decimal = CDec(CostPro * TasaDia)
+                Dim Result2 As Decimal = CostPro * TasaDia
                 If Not Result2 = 0 Then row.Cells("CostProI").Value = Format(Result2, "####0.00##")
-                Dim Result3 As Decimal = CDec(CostAnt * TasaDia)
+                Dim Result3 As Decimal = CostAnt * TasaDia
                 If Not Result3 = 0 Then row.Cells("CostAntI").Value = Format(Result3, "####0.00##")
-                Dim Result4 As Decimal = CDec(Precio1 * TasaDia)
+                Dim Result4 As Decimal = Precio1 * TasaDia
                 If Not Result4 = 0 Then row.Cells("PrecioI1").Value = Format(Result4, "####0.00##")
-                Dim Result5 As Decimal = CDec(Precio2 * TasaDia)
+                Dim Result5 As Decimal = Precio2 * TasaDia
                 If Not Result5 = 0 Then row.Cells("PrecioI2").Value = Format(Result5, "####0.00##")
-                Dim Result6 As Decimal = CDec(Precio3 * TasaDia)
+                Dim Result6 As Decimal = Precio3 * TasaDia
                 If Not Result6 = 0 Then row.Cells("PrecioI3").Value = Format(Result6, "####0.00##")
-                Dim Result7 As Decimal = CDec(PrecioU1 * TasaDia)
+                Dim Result7 As Decimal = PrecioU1 * TasaDia
                 If Not Result7 = 0 Then row.Cells("PrecioIU1").Value = Format(Result7, "####0.00##")
-                Dim Result8 As Decimal = CDec(PrecioU2 * TasaDia)
+                Dim Result8 As Decimal = PrecioU2 * TasaDia
                 If Not Result8 = 0 Then row.Cells("PrecioIU2").Value = Format(Result8, "####0.00##")
-                Dim Result9 As Decimal = CDec(PrecioU3 * TasaDia)
+                Dim Result9 As Decimal = PrecioU3 * TasaDia
                 If Not Result9 = 0 Then row.Cells("PrecioIU3").Value = Format(Result9, "####0.00##")
             ElseIf TipoConver = 2 Then
                 If TasaDia > 0 Then
-                    Dim Result1 As Decimal = CDec(CostAct / TasaDia)
+                    Dim Result1 As Decimal = CostAct / TasaDia
                     If Not Result1 = 0 Then row.Cells("CostActI").Value = Format(Result1, "####0.00##")
-                    Dim Result2 As Decimal = CDec(CostPro / TasaDia)
+                    Dim Result2 As Decimal = CostPro / TasaDia
                     If Not Result2 = 0 Then row.Cells("CostProI").Value = Format(Result2, "####0.00##")
-                    Dim Result3 As Decimal = CDec(CostAnt / TasaDia)
+                    Dim Result3 As Decimal = CostAnt / TasaDia
                     If Not Result3 = 0 Then row.Cells("CostAntI").Value = Format(Result3, "####0.00##")
-                    Dim Result4 As Decimal = CDec(Precio1 / TasaDia)
+                    Dim Result4 As Decimal = Precio1 / TasaDia
                     If Not Result4 = 0 Then row.Cells("PrecioI1").Value = Format(Result4, "####0.00##")
-                    Dim Result5 As Decimal = CDec(Precio2 / TasaDia)
+                    Dim Result5 As Decimal = Precio2 / TasaDia
                     If Not Result5 = 0 Then row.Cells("PrecioI2").Value = Format(Result5, "####0.00##")
-                    Dim Result6 As Decimal = CDec(Precio3 / TasaDia)
+                    Dim Result6 As Decimal = Precio3 / TasaDia
                     If Not Result6 = 0 Then row.Cells("PrecioI3").Value = Format(Result6, "####0.00##")
-                    Dim Result7 As Decimal = CDec(PrecioU1 / TasaDia)
+                    Dim Result7 As Decimal = PrecioU1 / TasaDia
                     If Not Result7 = 0 Then row.Cells("PrecioIU1").Value = Format(Result7, "####0.00##")
-                    Dim Result8 As Decimal = CDec(PrecioU2 / TasaDia)
+                    Dim Result8 As Decimal = PrecioU2 / TasaDia
                     If Not Result8 = 0 Then row.Cells("PrecioIU2").Value = Format(Result8, "####0.00##")
-                    Dim Result9 As Decimal = CDec(PrecioU3 / TasaDia)
+                    Dim Result9 As Decimal = PrecioU3 / TasaDia
                     If Not Result9 = 0 Then row.Cells("PrecioIU3").Value = Format(Result9, "####0.00##")
                 End If
             End If
@@ -1411,7 +1411,7 @@ Public Class Form17
             Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
             ServProd(Col, i).Value = Valor
             If TipoConver = 1 Then
-                Dim PrecioSI As Decimal = CDec(Valor / TasaCambio)
+                Dim PrecioSI As Decimal = Valor / TasaCambio
                 If Not PrecioSI = 0 Then
                     If RadioButton1.Checked Then
                         ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1420,7 +1420,7 @@ Public Class Form17
                     End If
                 End If
             ElseIf TipoConver = 2 Then
-                Dim PrecioCI As Decimal = CDec(Valor * TasaCambio)
+                Dim PrecioCI As Decimal = Valor * TasaCambio
                 If Not PrecioCI = 0 Then
                     If RadioButton1.Checked Then
                         ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
@@ -1444,7 +1444,7 @@ Public Class Form17
                 Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
                 ServProd(Col, i).Value = Valor
                 If TipoConver = 1 Then
-                    Dim PrecioSI As Decimal = CDec(Valor / TasaCambio)
+                    Dim PrecioSI As Decimal = Valor / TasaCambio
                     If Not PrecioSI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1453,7 +1453,7 @@ Public Class Form17
                         End If
                     End If
                 ElseIf TipoConver = 2 Then
-                    Dim PrecioCI As Decimal = CDec(Valor * TasaCambio)
+                    Dim PrecioCI As Decimal = Valor * TasaCambio
                     If Not PrecioCI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
@@ -1478,7 +1478,7 @@ Public Class Form17
                 Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
                 ServProd(Col, i).Value = Valor
                 If TipoConver = 1 Then
-                    Dim PrecioSI As Decimal = CDec(Valor / TasaCambio)
+                    Dim PrecioSI As Decimal = Valor / TasaCambio
                     If Not PrecioSI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1487,7 +1487,7 @@ Public Class Form17
                         End If
                     End If
                 ElseIf TipoConver = 2 Then
-                    Dim PrecioCI As Decimal = CDec(Valor * TasaCambio)
+                    Dim PrecioCI As Decimal = Valor * TasaCambio
                     If Not PrecioCI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
