@@ -117,8 +117,7 @@ Public Class Form17
         ' Rows.Add fills columns in order, so "TODAS" lands in the second column of the returned
         ' table with 0 in the first. ComboBox2_SelectionChangeCommitted recognises it by its text
         ' and clears the instance filter.
-        Dim DT As DataTable = TryCast(ComboBox2.DataSource, DataTable)
-        DT.Rows.Add(0, "TODAS")
+        TryCast(ComboBox2.DataSource, DataTable).Rows.Add(0, "TODAS")
         ComboBox2.Text = "TODAS"
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
@@ -686,8 +685,7 @@ Public Class Form17
             AgregarTasa(Factor)
             ModificarFactor(Factor)
 
-            Dim Result2 As String = InsertarPreciosProdServFactor(ProdServ.EsServ, ServProd, Panel1, ProgressBar1, Texto1, Texto2, Texto3, BtnAcep1)
-            Result = Result2
+            Result = InsertarPreciosProdServFactor(ProdServ.EsServ, ServProd, Panel1, ProgressBar1, Texto1, Texto2, Texto3, BtnAcep1)
             ' The insert reports failure as text whose first word is "Error". In that case the
             ' progress panel stays up with its message instead of being cleared.
             If Split(Result, " ")(0) = "Error" Then
@@ -1273,8 +1271,7 @@ Public Class Form17
                         For Each row7 In DT1.Rows
                             BuscCod2 = row7("CodItem").ToString
                             If BuscCod = BuscCod2 Then
-                                Dim TablaGrid = TryCast(ServProd.DataSource, DataTable)
-                                TablaGrid.ImportRow(row7)
+                                TryCast(ServProd.DataSource, DataTable).ImportRow(row7)
                             End If
                         Next
                         Cont1 += 1
@@ -1406,12 +1403,11 @@ Public Class Form17
         Dim Row As Integer = ServProd.CurrentCell.RowIndex
         Dim Col As Integer = ServProd.CurrentCell.ColumnIndex
         Dim Valor As Decimal = CDec(ServProd(Col, Row).FormattedValue)
-        Dim TasaCambio = TasaDia
         For i As Integer = 0 To ServProd.RowCount - 1
             Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
             ServProd(Col, i).Value = Valor
             If TipoConver = 1 Then
-                Dim PrecioSI As Decimal = Valor / TasaCambio
+                Dim PrecioSI As Decimal = Valor / TasaDia
                 If Not PrecioSI = 0 Then
                     If RadioButton1.Checked Then
                         ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1420,7 +1416,7 @@ Public Class Form17
                     End If
                 End If
             ElseIf TipoConver = 2 Then
-                Dim PrecioCI As Decimal = Valor * TasaCambio
+                Dim PrecioCI As Decimal = Valor * TasaDia
                 If Not PrecioCI = 0 Then
                     If RadioButton1.Checked Then
                         ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
@@ -1438,13 +1434,12 @@ Public Class Form17
         Dim Row As Integer = ServProd.CurrentCell.RowIndex
         Dim Col As Integer = ServProd.CurrentCell.ColumnIndex
         Dim Valor As Decimal = CDec(ServProd(Col, Row).FormattedValue)
-        Dim TasaCambio = TasaDia
         For i As Integer = 0 To ServProd.RowCount - 1
             If Row <= i Then
                 Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
                 ServProd(Col, i).Value = Valor
                 If TipoConver = 1 Then
-                    Dim PrecioSI As Decimal = Valor / TasaCambio
+                    Dim PrecioSI As Decimal = Valor / TasaDia
                     If Not PrecioSI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1453,7 +1448,7 @@ Public Class Form17
                         End If
                     End If
                 ElseIf TipoConver = 2 Then
-                    Dim PrecioCI As Decimal = Valor * TasaCambio
+                    Dim PrecioCI As Decimal = Valor * TasaDia
                     If Not PrecioCI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
@@ -1472,13 +1467,12 @@ Public Class Form17
         Dim Row As Integer = ServProd.CurrentCell.RowIndex
         Dim Col As Integer = ServProd.CurrentCell.ColumnIndex
         Dim Valor As Decimal = CDec(ServProd(Col, Row).FormattedValue)
-        Dim TasaCambio = TasaDia
         For i As Integer = 0 To ServProd.RowCount - 1
             If Row >= i Then
                 Dim IVA As Decimal = CDec(ServProd.Rows(i).Cells("MtoTax").Value)
                 ServProd(Col, i).Value = Valor
                 If TipoConver = 1 Then
-                    Dim PrecioSI As Decimal = Valor / TasaCambio
+                    Dim PrecioSI As Decimal = Valor / TasaDia
                     If Not PrecioSI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioSI / (1 + (IVA / 100))), "####0.00##")
@@ -1487,7 +1481,7 @@ Public Class Form17
                         End If
                     End If
                 ElseIf TipoConver = 2 Then
-                    Dim PrecioCI As Decimal = Valor * TasaCambio
+                    Dim PrecioCI As Decimal = Valor * TasaDia
                     If Not PrecioCI = 0 Then
                         If RadioButton1.Checked Then
                             ServProd.Rows(i).Cells(Col - 1).Value = Format((PrecioCI / (1 + (IVA / 100))), "####0.00##")
