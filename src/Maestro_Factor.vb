@@ -193,7 +193,6 @@ Module Maestro_Factor
         Else
             GVacio = 1
         End If
-        Dim EsVacio As Integer = GVacio
         Dim sql As String = ""
         Dim sqlFiltro As String = ""
         Dim sqlProveedor As String = ""
@@ -289,7 +288,7 @@ FROM
 	FROM SASERV S WITH (NOLOCK)
 	LEFT JOIN (SELECT MAX(Monto) MtoTax,CodServ FROM SATAXSRV GROUP BY CodServ) I ON I.CodServ=S.CodServ
 	WHERE S.Activo=1) PS
-	WHERE (1=" & EsVacio & ") AND EsServ=" & EsServ_F & "
+	WHERE (1=" & GVacio & ") AND EsServ=" & EsServ_F & "
     " & sqlFiltro & sqlProveedor & sqlInstr & sqlExisten
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.Parameters.AddWithValue("@Filtro", If(Filtro_F, ""))
