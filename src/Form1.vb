@@ -239,10 +239,10 @@ Public Class Form1
     End Function
 
     Private Sub BtnNuevaConex_Click(sender As Object, e As EventArgs) Handles BtnNuevaConex.Click
-        Dim vsv As String
+        Dim RespVersion As String
         If Pase = "SI" Then
-            vsv = ActualizarVersion()
-            If vsv = "SI" Then
+            RespVersion = ActualizarVersion()
+            If RespVersion = "SI" Then
                 If MsgBox("Se ha detectado una versión inferior a la actual" & vbCr & "¿Desea actualizar a la nueva versión " & IdVersion & "?", vbQuestion + vbYesNo) = MsgBoxResult.Yes Then
                     ' Checked only after the update is accepted; an empty serial stops before
                     ' Programar runs.
@@ -259,7 +259,7 @@ Public Class Form1
                     ' Hidden rather than closed, so this form stays alive while Form11 runs.
                     Hide()
                 End If
-            ElseIf vsv = "NO" Then
+            ElseIf RespVersion = "NO" Then
                 If My.Settings.LicenSaintClient = "" Then
                     MsgBox("Se ha detectado que esta base de datos no posee licencia Saint verifique e intente de nuevo", vbCritical)
                     Exit Sub
@@ -281,9 +281,9 @@ Public Class Form1
         Logueo = ConsultarUsuario(TextBox1.Text, TextBox2.Text)
         ' Runs before the login result is checked, so the higher-version prompt can appear even
         ' for a wrong password.
-        Dim vsv As String = ActualizarVersion()
+        Dim RespVersion As String = ActualizarVersion()
         If Logueo = 1 Then
-            If vsv = "SI" Then
+            If RespVersion = "SI" Then
                 If MsgBox("Se ha detectado una versión inferior a la actual" & vbCr & "¿Desea actualizar a la nueva versión " & IdVersion & "?", vbQuestion + vbYesNo) = MsgBoxResult.Yes Then
                     If My.Settings.LicenSaintClient = "" Then
                         MsgBox("Se ha detectado que esta base de datos no posee licencia Saint verifique e intente de nuevo", vbCritical)
@@ -300,7 +300,7 @@ Public Class Form1
                     TextBox2.Text = ""
                     TextBox1.Focus()
                 End If
-            ElseIf vsv = "NO" Then
+            ElseIf RespVersion = "NO" Then
                 If My.Settings.LicenSaintClient = "" Then
                     MsgBox("Se ha detectado que esta base de datos no posee licencia Saint verifique e intente de nuevo", vbCritical)
                     Exit Sub
@@ -308,7 +308,7 @@ Public Class Form1
                 Form11.Show()
                 Hide()
                 Form2.Close()
-            ElseIf vsv = "Sup" Then
+            ElseIf RespVersion = "Sup" Then
                 ' Only Button1 is disabled; BtnAcceder still calls Acceder.
                 Button1.Enabled = False
                 TextBox1.Text = ""
