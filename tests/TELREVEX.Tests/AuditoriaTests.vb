@@ -1,4 +1,4 @@
-''' <summary>Job 10: Auditoria (Form9) lists what Form5 and Form14 leave in the audit log, filtered by dates.</summary>
+''' <summary>Auditoria (Form9) lists what Form5 and Form14 leave in the audit log, filtered by dates.</summary>
 Public Class AuditoriaTests
     Implements IDisposable
 

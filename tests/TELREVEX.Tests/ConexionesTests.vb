@@ -1,4 +1,4 @@
-''' <summary>Job 3: connections saved from Form2, chosen in Form1's ComboBox1, deleted in Form3.</summary>
+''' <summary>Connections saved from Form2, chosen in Form1's ComboBox1, deleted in Form3.</summary>
 Public Class ConexionesTests
     Private Function NuevoForm1() As Form1
         Formularios.Form1 = Nothing

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 9: e-mail settings (Form23), saved in SACONF and TelrevexEmail, and the test mail.</summary>
+''' <summary>E-mail settings (Form23), saved in SACONF and TelrevexEmail, and the test mail.</summary>
 Public Class EmailTests
     Implements IDisposable
 

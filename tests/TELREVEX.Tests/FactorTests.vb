@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 8: Precio Factor (Form17, Form18, Form7).</summary>
+''' <summary>Precio Factor (Form17, Form18, Form7).</summary>
 Public Class FactorTests
     Private Function Abrir(usuario As String, nivel As String) As Form17
         Ajustes.CodUsua = usuario

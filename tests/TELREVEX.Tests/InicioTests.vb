@@ -1,4 +1,4 @@
-''' <summary>Job 1: the start and its expiry check.</summary>
+''' <summary>The start and its expiry check.</summary>
 Public Class InicioTests
     <Fact>
     Public Sub Form1_VersionVencida_AvisaYCierra()

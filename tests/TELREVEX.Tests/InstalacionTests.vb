@@ -1,4 +1,4 @@
-''' <summary>Jobs 4 and 10: the first login on a new company database installs the program; a rerun changes nothing.</summary>
+''' <summary>The first login on a new company database installs the program; a rerun changes nothing.</summary>
 Public Class InstalacionTests
     Private Const Pregunta As String = "¿Desea actualizar a la nueva versión 1.3.7?"
 

@@ -1,4 +1,4 @@
-''' <summary>Jobs 5, 11 and 12: the menu's licence checks, Licenciamiento (Form4), the licence information behind Form1.PictureBox2, the virtual keyboard.</summary>
+''' <summary>The menu's licence checks, Licenciamiento (Form4), the licence information behind Form1.PictureBox2, the virtual keyboard.</summary>
 Public Class LicenciaTests
     Private Const Rechazo As String = "Licencia no válida: serial "
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports ClosedXML.Excel
 
-''' <summary>Job 7: Cambio de Precios Masivos (Form14, Form16), undo/redo, report by e-mail, Excel.</summary>
+''' <summary>Cambio de Precios Masivos (Form14, Form16), undo/redo, report by e-mail, Excel.</summary>
 Public Class MasivoTests
     Implements IDisposable
 

@@ -1,4 +1,4 @@
-''' <summary>Jobs 2 and 5: the first run's welcome screen; the menu's (Form11) way into each screen and back, and its exit.</summary>
+''' <summary>The first run's welcome screen; the menu's (Form11) way into each screen and back, and its exit.</summary>
 Public Class MenuTests
     Private Function Estado(m As Form11) As String
         Return String.Join(",", {m.Panel1, m.Panel2, m.Panel3, m.Panel4, m.Panel5, m.Panel6, m.Panel7}.Select(Function(p) p.Visible & "@" & p.Top)) & " " & m.Height & " " &

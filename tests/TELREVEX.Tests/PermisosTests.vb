@@ -1,4 +1,4 @@
-''' <summary>Jobs 5 and 9: module rights per level (Form5) shape the menu (Form11); a station's default user (Form6).</summary>
+''' <summary>Module rights per level (Form5) shape the menu (Form11); a station's default user (Form6).</summary>
 Public Class PermisosTests
     <Fact>
     Public Sub Form5_NegarModulo_LoOcultaEnElMenuDelNivel_YAudita()

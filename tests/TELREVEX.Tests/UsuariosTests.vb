@@ -1,4 +1,4 @@
-''' <summary>Job 4: the login against Saint's users, the recorded user, the reset, and Form8's supervisor authorization.</summary>
+''' <summary>The login against Saint's users, the recorded user, the reset, and Form8's supervisor authorization.</summary>
 Public Class UsuariosTests
     Private Function NuevoForm1() As Form1
         Formularios.Form1 = Nothing

@@ -1,6 +1,6 @@
 Imports System.Globalization
 
-''' <summary>Job 6: Visor de Precios (Form12), lookups as the station's settings say.</summary>
+''' <summary>Visor de Precios (Form12), lookups as the station's settings say.</summary>
 Public Class VisorTests
     Implements IDisposable
 
