@@ -45,7 +45,7 @@ Public Class MenuTests
         Formularios.Bienvenida = Nothing
         Dim b = Formularios.Bienvenida
         ' Stops a timer that never closes it from hanging the run.
-        Dim reserva As New Threading.Timer(Sub() b.BeginInvoke(Sub() b.Close()), Nothing, 15000, -1)
+        Dim reserva As New Threading.Timer(Sub() b.BeginInvoke(Sub() b.Close()), Nothing, 15000, Threading.Timeout.Infinite)
         Dim t = Diagnostics.Stopwatch.StartNew()
         b.ShowDialog()
         reserva.Dispose()
