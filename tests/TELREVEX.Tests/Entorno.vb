@@ -35,7 +35,7 @@ Friend Module Entorno
         Return Path.Combine(dir.FullName, ruta)
     End Function
 
-    ''' <summary>Creates a company database from the Saint script; with activar, makes it the program's connection.</summary>
+    ''' <summary>Creates a company database from the Saint script and makes it the program's connection; with instalar, runs the install on it.</summary>
     Public Function NuevaEmpresa(Optional instalar As Boolean = True) As String
         Dialogos.Iniciar()
         Dim bd = "EMP" & Guid.NewGuid().ToString("N").Substring(0, 10).ToUpper()
